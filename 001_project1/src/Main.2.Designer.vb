@@ -1,0 +1,53 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cbRWarn12 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn1 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn8 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn10 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn5 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn6 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn7 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ScreenSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Small800X600ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Large1024X768ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbRWarn13 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn14 As System.Windows.Forms.CheckBox
+    Friend WithEvents PrintForm1 As Microsoft.VisualBasic.PowerPacks.Printing.PrintForm
+    Friend WithEvents pbLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents PrintPreviewToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Protected WithEvents PrintToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateControlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DownloadConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadDefaultConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents cbWailCoastDown As System.Windows.Forms.CheckBox
+    Friend WithEvents gbSirenControl As System.Windows.Forms.GroupBox
+    Friend WithEvents cbSirenDependent As System.Windows.Forms.CheckBox
+    Friend WithEvents gbSirenInputControl As System.Windows.Forms.GroupBox
+    Friend WithEvents cbSirenMute As System.Windows.Forms.CheckBox
+    Friend WithEvents txtSirenMute As System.Windows.Forms.TextBox
+    Friend WithEvents gbSweepControl As System.Windows.Forms.GroupBox
+    Friend WithEvents cbAutoSweep As System.Windows.Forms.CheckBox
+    Friend WithEvents cbManualSweep As System.Windows.Forms.CheckBox
+    Friend WithEvents cbYelpCoastDown As System.Windows.Forms.CheckBox
+    Friend WithEvents cbPriorityCoastDown As System.Windows.Forms.CheckBox
+    Friend WithEvents cbHiLowCoastDown As System.Windows.Forms.CheckBox
+    Friend WithEvents cbExtRelay1 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbExtRelay2 As System.Windows.Forms.CheckBox
+    Friend WithEvents gbExtRelayFunct As System.Windows.Forms.GroupBox
+    Friend WithEvents rbExt300fpm As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExt90fpm As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExt200fpm As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExt120fpm As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExt75fpm As System.Windows.Forms.RadioButton
+    Friend WithEvents cbExtRelay4 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbExtRelay3 As System.Windows.Forms.CheckBox
+    Friend WithEvents rbExtActionFlash As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExtQuadFlash As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExtSteadyPulse As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExtFedPulse As System.Windows.Forms.RadioButton
+    Friend WithEvents rbExtDblFlash As System.Windows.Forms.RadioButton
+End Class

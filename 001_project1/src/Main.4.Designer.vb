@@ -1,0 +1,54 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cbStandBy As System.Windows.Forms.CheckBox
+    Friend WithEvents gbSSWSig As System.Windows.Forms.GroupBox
+    Friend WithEvents cbSSWWarn1 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSSWWarn4 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSSWWarn2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSSWWarn3 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSSWLeft As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSSWCenter As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSSWRight As System.Windows.Forms.CheckBox
+    Friend WithEvents txtSSWsm As System.Windows.Forms.TextBox
+    Friend WithEvents gbButtonActive As System.Windows.Forms.GroupBox
+    Friend WithEvents btn14 As valdeRo.valdeRo
+    Friend WithEvents btn3 As valdeRo.valdeRo
+    Friend WithEvents btn5 As valdeRo.valdeRo
+    Friend WithEvents btn4 As valdeRo.valdeRo
+    Friend WithEvents btn2 As valdeRo.valdeRo
+    Friend WithEvents btn1 As valdeRo.valdeRo
+    Friend WithEvents btn15 As valdeRo.valdeRo
+    Friend WithEvents cbSDependentDisable As System.Windows.Forms.CheckBox
+    Friend WithEvents cbHRpowerup As System.Windows.Forms.CheckBox
+    Friend WithEvents connectionTimer As System.Windows.Forms.Timer
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SystemOptionsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadDefaultSSP2000ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadDefaultSSP3000ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TestConfigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContentsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndexToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cbWhiteCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents txtWhiteLightOff As System.Windows.Forms.TextBox
+    Friend WithEvents gbSirenSSP3000 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents gbSpecSMFront As System.Windows.Forms.GroupBox
+    Friend WithEvents cbSpecFSMWLCutoff As System.Windows.Forms.CheckBox
+End Class

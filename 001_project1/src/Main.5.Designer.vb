@@ -1,0 +1,50 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cbUnitrolHetro As System.Windows.Forms.CheckBox
+    Friend WithEvents cbUnitrolWail As System.Windows.Forms.CheckBox
+    Friend WithEvents cbUnitrolYelp As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbUnitrolTimer As System.Windows.Forms.ComboBox
+    Friend WithEvents gbHornControl As System.Windows.Forms.GroupBox
+    Friend WithEvents cbManualCoastDown As System.Windows.Forms.CheckBox
+    Friend WithEvents cbFutura As System.Windows.Forms.CheckBox
+    Friend WithEvents cbAlarm As System.Windows.Forms.CheckBox
+    Friend WithEvents cbUnitrolAirHorn As System.Windows.Forms.CheckBox
+    Friend WithEvents cbUnitrolSweep As System.Windows.Forms.CheckBox
+    Friend WithEvents cbTapII As System.Windows.Forms.CheckBox
+    Friend WithEvents cbHandsFree As System.Windows.Forms.CheckBox
+    Friend WithEvents cbUnitrolIntersection As System.Windows.Forms.CheckBox
+    Friend WithEvents TabILSControl As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage15 As System.Windows.Forms.TabPage
+    Friend WithEvents cbSIFZ As System.Windows.Forms.CheckBox
+    Friend WithEvents gbILSFront As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbSIFZSteadyBurn As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSIFZCruiseLight As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSIFZTD As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSIFZSceneRight As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSIFZSceneL As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbSIFZScene As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbILSFIntersection As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbILSFPattern As System.Windows.Forms.ComboBox
+    Friend WithEvents cbILSFWhiteCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSTakeDown As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSSceneRight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSSteadyBurn As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSFDimming As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSSceneLeft As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSFlashingTD As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSFLCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSFCruise As System.Windows.Forms.CheckBox
+    Friend WithEvents cbFILS As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage16 As System.Windows.Forms.TabPage
+    Friend WithEvents gbILSRearL As System.Windows.Forms.GroupBox
+    Friend WithEvents cbILSRLWorkLight As System.Windows.Forms.CheckBox
+    Friend WithEvents lblILSRLIntersection As System.Windows.Forms.Label
+    Friend WithEvents lblILSRLPattern As System.Windows.Forms.Label
+    Friend WithEvents cbILSRLCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbILSRLIntersection As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbILSRLPattern As System.Windows.Forms.ComboBox
+    Friend WithEvents cbILSRLCruiseLight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSRLDimming As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRLowerILS As System.Windows.Forms.CheckBox
+End Class

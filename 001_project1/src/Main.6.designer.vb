@@ -1,0 +1,51 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabPage17 As System.Windows.Forms.TabPage
+    Friend WithEvents gbILSRearU As System.Windows.Forms.GroupBox
+    Friend WithEvents cbILSRUWorkLight As System.Windows.Forms.CheckBox
+    Friend WithEvents lblILSRUIntersection As System.Windows.Forms.Label
+    Friend WithEvents lblILSRUPattern As System.Windows.Forms.Label
+    Friend WithEvents cbILSRUCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbILSRUIntersection As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbILSRUPattern As System.Windows.Forms.ComboBox
+    Friend WithEvents cbILSRUCruiseLight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbILSRUDimming As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRUpperILS As System.Windows.Forms.CheckBox
+    Friend WithEvents cbScene As System.Windows.Forms.CheckBox
+    Friend WithEvents gbAuxLBFunct As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbPatternIN As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbPatternLB As System.Windows.Forms.ComboBox
+    Friend WithEvents cbRearScene As System.Windows.Forms.CheckBox
+    Friend WithEvents cbAutoDim As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSceneL As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSceneR As System.Windows.Forms.CheckBox
+    Friend WithEvents cbCruiseLightII As System.Windows.Forms.CheckBox
+    Friend WithEvents cbPSCutoff As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSceneLight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbDSCutoff As System.Windows.Forms.CheckBox
+    Friend WithEvents cbJogLeft As System.Windows.Forms.CheckBox
+    Friend WithEvents cbJogRight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRearCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents cbFrontCutOff As System.Windows.Forms.CheckBox
+    Friend WithEvents cbDimmingLB As System.Windows.Forms.CheckBox
+    Friend WithEvents cbSteadyBurn As System.Windows.Forms.CheckBox
+    Friend WithEvents cbCruiseLight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbWorkLight As System.Windows.Forms.CheckBox
+    Friend WithEvents cbLeftAlley As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRightAlley As System.Windows.Forms.CheckBox
+    Friend WithEvents cbFlashingHalogen As System.Windows.Forms.CheckBox
+    Friend WithEvents cbTD As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbLBControl As System.Windows.Forms.ComboBox
+    Friend WithEvents lbErrorProvider As System.Windows.Forms.ErrorProvider
+    Friend WithEvents lblLightBar As System.Windows.Forms.Label
+    Friend WithEvents lbToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArjentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LegendToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents legendLPXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ValorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IntegrityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VisionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NavigatorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WizardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,55 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnRelay6 As valdeRo.valdeRo
+    Friend WithEvents GBSignalMaster As System.Windows.Forms.GroupBox
+    Friend WithEvents cbRLowPower As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRFast As System.Windows.Forms.CheckBox
+    Friend WithEvents plVRButton As System.Windows.Forms.Panel
+    Friend WithEvents btnRelay14 As valdeRo.valdeRo
+    Friend WithEvents btnRelay15 As valdeRo.valdeRo
+    Friend WithEvents lblNonRSAEWarn As System.Windows.Forms.Label
+    Friend WithEvents lblRSAEWarn As System.Windows.Forms.Label
+    Friend WithEvents gbPhaseAB As System.Windows.Forms.GroupBox
+    Friend WithEvents gbActiveHiLo As System.Windows.Forms.GroupBox
+    Friend WithEvents rbActiveLow As System.Windows.Forms.RadioButton
+    Friend WithEvents rbActiveHi As System.Windows.Forms.RadioButton
+    Friend WithEvents rbPhaseB As System.Windows.Forms.RadioButton
+    Friend WithEvents rbPhaseA As System.Windows.Forms.RadioButton
+    Friend WithEvents gbRelayFunct As System.Windows.Forms.GroupBox
+    Friend WithEvents rb75FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSteadyOn As System.Windows.Forms.RadioButton
+    Friend WithEvents rb300FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rb90FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rb200FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rb120FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents gpRelay As System.Windows.Forms.GroupBox
+    Friend WithEvents lblHRelay As System.Windows.Forms.Label
+    Friend WithEvents lblHLRelay As System.Windows.Forms.Label
+    Friend WithEvents cbLBHRelay As System.Windows.Forms.CheckedListBox
+    Friend WithEvents cbLBHLRelay As System.Windows.Forms.CheckedListBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents btnParkDetect As Ctl3d.Ctl3dPushButton
+    Friend WithEvents btnInput3 As Ctl3d.Ctl3dPushButton
+    Friend WithEvents btnHornRing As Ctl3d.Ctl3dPushButton
+    Friend WithEvents btnInput1 As Ctl3d.Ctl3dPushButton
+    Friend WithEvents btnInput4 As Ctl3d.Ctl3dPushButton
+    Friend WithEvents btnInput2 As Ctl3d.Ctl3dPushButton
+    Friend WithEvents gbOffState As System.Windows.Forms.GroupBox
+    Friend WithEvents rbInverse As System.Windows.Forms.RadioButton
+    Friend WithEvents rbOpenOff As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl2amp As System.Windows.Forms.Label
+    Friend WithEvents lbl10Amp As System.Windows.Forms.Label
+    Friend WithEvents gbSiren As System.Windows.Forms.GroupBox
+    Friend WithEvents cbWail As System.Windows.Forms.CheckBox
+    Friend WithEvents cbHiLow As System.Windows.Forms.CheckBox
+    Friend WithEvents cbAirHorn As System.Windows.Forms.CheckBox
+    Friend WithEvents cbManual As System.Windows.Forms.CheckBox
+    Friend WithEvents cbPriority As System.Windows.Forms.CheckBox
+    Friend WithEvents cbYelp As System.Windows.Forms.CheckBox
+    Friend WithEvents gbRSigDim As System.Windows.Forms.GroupBox
+    Friend WithEvents cbRWarn11 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn9 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn3 As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRWarn4 As System.Windows.Forms.CheckBox
+End Class

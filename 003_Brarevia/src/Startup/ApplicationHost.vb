@@ -1,0 +1,6 @@
+Namespace Startup
+
+Partial Friend Class ApplicationHost
+    Inherits Microsoft.VisualBasic.ApplicationServices.ApplicationBase
+End Class
+End Namespace
