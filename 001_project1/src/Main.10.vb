@@ -76,11 +76,11 @@ Partial Public Class Main
 
             RelayClear()
 
-            treePos = Module1.CBRelay
+            treePos = CBRelay
             treeChildData = "Relay 10 Active Hi/Lo"
             FunctArrayIndex(treePos, treeChildData, "")
             Dim treeNodeIdx As Object
-            treeNodeIdx = BtnCfgView.Nodes.Item(Module1.CBRelay)
+            treeNodeIdx = BtnCfgView.Nodes.Item(CBRelay)
             ' Counted after FunctArrayIndex has run, so RelayPos is the 1-based position of the
             ' last entry: three entries give 3, the same rule as iCount + 1 above.
             RelayPos = treeNodeIdx.nodes.count
@@ -193,7 +193,7 @@ Partial Public Class Main
                 SearchTree()
             Next
 
-            treePos = Module1.CBExternal_Relay
+            treePos = CBExternal_Relay
             treeChildData = "Activate 2_Channel"
             FunctArrayIndex(treePos, treeChildData, "")
             ' With overLoadBTN set, this box stays unchecked, the relay boxes stay cleared, and
@@ -225,7 +225,7 @@ Partial Public Class Main
         End If
 
         If (cbExtRelay1.CheckState = CheckState.Unchecked) Then
-            treePos = Module1.CBExternal_Relay
+            treePos = CBExternal_Relay
             treeChildData = "Relay 1"
             FunctArrayIndex(treePos, treeChildData, "")
             ' When overLoadBTN is True after FunctArrayIndex, the box stays unchecked.
@@ -248,7 +248,7 @@ Partial Public Class Main
         End If
 
         If cbExtRelay2.CheckState = CheckState.Unchecked Then
-            treePos = Module1.CBExternal_Relay
+            treePos = CBExternal_Relay
             treeChildData = "Relay 2"
             FunctArrayIndex(treePos, treeChildData, "")
             If overLoadBTN = True Then
@@ -270,7 +270,7 @@ Partial Public Class Main
         End If
 
         If cbExtRelay3.CheckState = CheckState.Unchecked Then
-            treePos = Module1.CBExternal_Relay
+            treePos = CBExternal_Relay
             treeChildData = "Relay 3"
             FunctArrayIndex(treePos, treeChildData, "")
             If overLoadBTN = True Then
@@ -292,7 +292,7 @@ Partial Public Class Main
         End If
 
         If cbExtRelay4.CheckState = CheckState.Unchecked Then
-            treePos = Module1.CBExternal_Relay
+            treePos = CBExternal_Relay
             treeChildData = "Relay 4"
             FunctArrayIndex(treePos, treeChildData, "")
             If overLoadBTN = True Then

@@ -354,11 +354,11 @@ Partial Public Class Main
     Friend WithEvents cbLatitudeII As System.Windows.Forms.CheckBox
     Friend WithEvents LoadBlankSSP3000ConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
-    ''' This control and the other Private WithEvents controls can be reached only from inside Main.
-    ''' The Friend controls can be used by other code in the same assembly.
+    ''' Like the other Friend controls, these two can be used by other code in the same assembly
+    ''' (TCPControl sets them).
     ''' </summary>
-    Private WithEvents LoadBlankPA300CNConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Private WithEvents LoadBlankSSP2000ConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadBlankPA300CNConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadBlankSSP2000ConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents rbAdvanced As System.Windows.Forms.RadioButton
     Friend WithEvents rbSSP2000Inverse As System.Windows.Forms.RadioButton
