@@ -557,7 +557,7 @@ Partial Public Class Main
         Me.gbButtonPanel.Controls.Add(Me.plMain)
         Me.gbButtonPanel.Location = New System.Drawing.Point(0, 64)
         Me.gbButtonPanel.Name = "gbButtonPanel"
-        Me.gbButtonPanel.Size = New System.Drawing.Size(140, 440)
+        Me.gbButtonPanel.Size = New System.Drawing.Size(130, 466)
         Me.gbButtonPanel.Text = "Control Head"
         '
         'plMain
@@ -575,7 +575,7 @@ Partial Public Class Main
         Me.plMain.Controls.Add(Me.btnParkDetect)
         Me.plMain.Location = New System.Drawing.Point(3, 16)
         Me.plMain.Name = "plMain"
-        Me.plMain.Size = New System.Drawing.Size(134, 421)
+        Me.plMain.Size = New System.Drawing.Size(124, 447)
         '
         'plVRButton
         '
@@ -601,245 +601,245 @@ Partial Public Class Main
         Me.plVRButton.Controls.Add(Me.btnRelay15)
         Me.plVRButton.Location = New System.Drawing.Point(0, 0)
         Me.plVRButton.Name = "plVRButton"
-        Me.plVRButton.Size = New System.Drawing.Size(134, 288)
+        Me.plVRButton.Size = New System.Drawing.Size(124, 288)
         '
         'btnSlideSW1
         '
         Me.btnSlideSW1.Location = New System.Drawing.Point(2, 2)
         Me.btnSlideSW1.Name = "btnSlideSW1"
-        Me.btnSlideSW1.Size = New System.Drawing.Size(42, 24)
-        Me.btnSlideSW1.Text = "Slide 1"
+        Me.btnSlideSW1.Size = New System.Drawing.Size(39, 24)
+        Me.btnSlideSW1.Text = "SW 1"
         '
         'btnSlideSW2
         '
-        Me.btnSlideSW2.Location = New System.Drawing.Point(46, 2)
+        Me.btnSlideSW2.Location = New System.Drawing.Point(43, 2)
         Me.btnSlideSW2.Name = "btnSlideSW2"
-        Me.btnSlideSW2.Size = New System.Drawing.Size(42, 24)
-        Me.btnSlideSW2.Text = "Slide 2"
+        Me.btnSlideSW2.Size = New System.Drawing.Size(39, 24)
+        Me.btnSlideSW2.Text = "SW 2"
         '
         'btnSlideSW3
         '
-        Me.btnSlideSW3.Location = New System.Drawing.Point(90, 2)
+        Me.btnSlideSW3.Location = New System.Drawing.Point(84, 2)
         Me.btnSlideSW3.Name = "btnSlideSW3"
-        Me.btnSlideSW3.Size = New System.Drawing.Size(42, 24)
-        Me.btnSlideSW3.Text = "Slide 3"
+        Me.btnSlideSW3.Size = New System.Drawing.Size(38, 24)
+        Me.btnSlideSW3.Text = "SW 3"
         '
         'btnSignalMaster
         '
         Me.btnSignalMaster.Location = New System.Drawing.Point(2, 28)
         Me.btnSignalMaster.Name = "btnSignalMaster"
-        Me.btnSignalMaster.Size = New System.Drawing.Size(130, 24)
+        Me.btnSignalMaster.Size = New System.Drawing.Size(120, 24)
         Me.btnSignalMaster.Text = "Signal Master"
         '
         'btnWarn
         '
         Me.btnWarn.Location = New System.Drawing.Point(2, 54)
         Me.btnWarn.Name = "btnWarn"
-        Me.btnWarn.Size = New System.Drawing.Size(130, 24)
+        Me.btnWarn.Size = New System.Drawing.Size(120, 24)
         Me.btnWarn.Text = "Warn"
         '
         'btnRelay1
         '
         Me.btnRelay1.Location = New System.Drawing.Point(2, 80)
         Me.btnRelay1.Name = "btnRelay1"
-        Me.btnRelay1.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay1.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay1.Text = "Relay 1"
         '
         'btnRelay2
         '
-        Me.btnRelay2.Location = New System.Drawing.Point(68, 80)
+        Me.btnRelay2.Location = New System.Drawing.Point(63, 80)
         Me.btnRelay2.Name = "btnRelay2"
-        Me.btnRelay2.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay2.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay2.Text = "Relay 2"
         '
         'btnRelay3
         '
         Me.btnRelay3.Location = New System.Drawing.Point(2, 106)
         Me.btnRelay3.Name = "btnRelay3"
-        Me.btnRelay3.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay3.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay3.Text = "Relay 3"
         '
         'btnRelay4
         '
-        Me.btnRelay4.Location = New System.Drawing.Point(68, 106)
+        Me.btnRelay4.Location = New System.Drawing.Point(63, 106)
         Me.btnRelay4.Name = "btnRelay4"
-        Me.btnRelay4.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay4.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay4.Text = "Relay 4"
         '
         'btnRelay5
         '
         Me.btnRelay5.Location = New System.Drawing.Point(2, 132)
         Me.btnRelay5.Name = "btnRelay5"
-        Me.btnRelay5.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay5.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay5.Text = "Relay 5"
         '
         'btnRelay6
         '
-        Me.btnRelay6.Location = New System.Drawing.Point(68, 132)
+        Me.btnRelay6.Location = New System.Drawing.Point(63, 132)
         Me.btnRelay6.Name = "btnRelay6"
-        Me.btnRelay6.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay6.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay6.Text = "Relay 6"
         '
         'btnRelay7
         '
         Me.btnRelay7.Location = New System.Drawing.Point(2, 158)
         Me.btnRelay7.Name = "btnRelay7"
-        Me.btnRelay7.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay7.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay7.Text = "Relay 7"
         '
         'btnRelay8
         '
-        Me.btnRelay8.Location = New System.Drawing.Point(68, 158)
+        Me.btnRelay8.Location = New System.Drawing.Point(63, 158)
         Me.btnRelay8.Name = "btnRelay8"
-        Me.btnRelay8.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay8.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay8.Text = "Relay 8"
         '
         'btnRelay9
         '
         Me.btnRelay9.Location = New System.Drawing.Point(2, 184)
         Me.btnRelay9.Name = "btnRelay9"
-        Me.btnRelay9.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay9.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay9.Text = "Relay 9"
         '
         'btnRelay10
         '
-        Me.btnRelay10.Location = New System.Drawing.Point(68, 184)
+        Me.btnRelay10.Location = New System.Drawing.Point(63, 184)
         Me.btnRelay10.Name = "btnRelay10"
-        Me.btnRelay10.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay10.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay10.Text = "Relay 10"
         '
         'btnRelay11
         '
         Me.btnRelay11.Location = New System.Drawing.Point(2, 210)
         Me.btnRelay11.Name = "btnRelay11"
-        Me.btnRelay11.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay11.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay11.Text = "Relay 11"
         '
         'btnRelay12
         '
-        Me.btnRelay12.Location = New System.Drawing.Point(68, 210)
+        Me.btnRelay12.Location = New System.Drawing.Point(63, 210)
         Me.btnRelay12.Name = "btnRelay12"
-        Me.btnRelay12.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay12.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay12.Text = "Relay 12"
         '
         'btnRelay13
         '
         Me.btnRelay13.Location = New System.Drawing.Point(2, 236)
         Me.btnRelay13.Name = "btnRelay13"
-        Me.btnRelay13.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay13.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay13.Text = "Relay 13"
         '
         'btnRelay14
         '
-        Me.btnRelay14.Location = New System.Drawing.Point(68, 236)
+        Me.btnRelay14.Location = New System.Drawing.Point(63, 236)
         Me.btnRelay14.Name = "btnRelay14"
-        Me.btnRelay14.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay14.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay14.Text = "Relay 14"
         '
         'btnRelay15
         '
         Me.btnRelay15.Location = New System.Drawing.Point(2, 262)
         Me.btnRelay15.Name = "btnRelay15"
-        Me.btnRelay15.Size = New System.Drawing.Size(64, 24)
+        Me.btnRelay15.Size = New System.Drawing.Size(59, 24)
         Me.btnRelay15.Text = "Relay 15"
         '
         'btnAux1
         '
         Me.btnAux1.Location = New System.Drawing.Point(2, 290)
         Me.btnAux1.Name = "btnAux1"
-        Me.btnAux1.Size = New System.Drawing.Size(64, 24)
+        Me.btnAux1.Size = New System.Drawing.Size(59, 24)
         Me.btnAux1.Text = "Aux 1"
         '
         'btnAux2
         '
-        Me.btnAux2.Location = New System.Drawing.Point(68, 290)
+        Me.btnAux2.Location = New System.Drawing.Point(63, 290)
         Me.btnAux2.Name = "btnAux2"
-        Me.btnAux2.Size = New System.Drawing.Size(64, 24)
+        Me.btnAux2.Size = New System.Drawing.Size(59, 24)
         Me.btnAux2.Text = "Aux 2"
         '
         'btnAux3
         '
         Me.btnAux3.Location = New System.Drawing.Point(2, 316)
         Me.btnAux3.Name = "btnAux3"
-        Me.btnAux3.Size = New System.Drawing.Size(64, 24)
+        Me.btnAux3.Size = New System.Drawing.Size(59, 24)
         Me.btnAux3.Text = "Aux 3"
         '
         'btnAux4
         '
-        Me.btnAux4.Location = New System.Drawing.Point(68, 316)
+        Me.btnAux4.Location = New System.Drawing.Point(63, 316)
         Me.btnAux4.Name = "btnAux4"
-        Me.btnAux4.Size = New System.Drawing.Size(64, 24)
+        Me.btnAux4.Size = New System.Drawing.Size(59, 24)
         Me.btnAux4.Text = "Aux 4"
         '
         'btnInput1
         '
         Me.btnInput1.Location = New System.Drawing.Point(2, 342)
         Me.btnInput1.Name = "btnInput1"
-        Me.btnInput1.Size = New System.Drawing.Size(64, 24)
+        Me.btnInput1.Size = New System.Drawing.Size(59, 24)
         Me.btnInput1.Text = "Input 1"
         '
         'btnInput2
         '
-        Me.btnInput2.Location = New System.Drawing.Point(68, 342)
+        Me.btnInput2.Location = New System.Drawing.Point(63, 342)
         Me.btnInput2.Name = "btnInput2"
-        Me.btnInput2.Size = New System.Drawing.Size(64, 24)
+        Me.btnInput2.Size = New System.Drawing.Size(59, 24)
         Me.btnInput2.Text = "Input 2"
         '
         'btnInput3
         '
         Me.btnInput3.Location = New System.Drawing.Point(2, 368)
         Me.btnInput3.Name = "btnInput3"
-        Me.btnInput3.Size = New System.Drawing.Size(64, 24)
+        Me.btnInput3.Size = New System.Drawing.Size(59, 24)
         Me.btnInput3.Text = "Input 3"
         '
         'btnInput4
         '
-        Me.btnInput4.Location = New System.Drawing.Point(68, 368)
+        Me.btnInput4.Location = New System.Drawing.Point(63, 368)
         Me.btnInput4.Name = "btnInput4"
-        Me.btnInput4.Size = New System.Drawing.Size(64, 24)
+        Me.btnInput4.Size = New System.Drawing.Size(59, 24)
         Me.btnInput4.Text = "Input 4"
         '
         'btnHornRing
         '
         Me.btnHornRing.Location = New System.Drawing.Point(2, 394)
         Me.btnHornRing.Name = "btnHornRing"
-        Me.btnHornRing.Size = New System.Drawing.Size(64, 24)
+        Me.btnHornRing.Size = New System.Drawing.Size(120, 24)
         Me.btnHornRing.Text = "Horn Ring"
         '
         'btnParkDetect
         '
-        Me.btnParkDetect.Location = New System.Drawing.Point(68, 394)
+        Me.btnParkDetect.Location = New System.Drawing.Point(2, 420)
         Me.btnParkDetect.Name = "btnParkDetect"
-        Me.btnParkDetect.Size = New System.Drawing.Size(64, 24)
+        Me.btnParkDetect.Size = New System.Drawing.Size(120, 24)
         Me.btnParkDetect.Text = "Park Detect"
         '
         'btnEsc
         '
-        Me.btnEsc.Location = New System.Drawing.Point(2, 508)
+        Me.btnEsc.Location = New System.Drawing.Point(2, 532)
         Me.btnEsc.Name = "btnEsc"
-        Me.btnEsc.Size = New System.Drawing.Size(136, 26)
+        Me.btnEsc.Size = New System.Drawing.Size(126, 24)
         Me.btnEsc.Text = "Cancel Changes"
         '
         'btnEndTesting
         '
-        Me.btnEndTesting.Location = New System.Drawing.Point(2, 508)
+        Me.btnEndTesting.Location = New System.Drawing.Point(2, 532)
         Me.btnEndTesting.Name = "btnEndTesting"
-        Me.btnEndTesting.Size = New System.Drawing.Size(136, 26)
+        Me.btnEndTesting.Size = New System.Drawing.Size(126, 24)
         Me.btnEndTesting.Text = "End Testing"
         Me.btnEndTesting.Visible = False
         '
         'txtConnection
         '
-        Me.txtConnection.Location = New System.Drawing.Point(2, 538)
+        Me.txtConnection.Location = New System.Drawing.Point(2, 558)
         Me.txtConnection.Name = "txtConnection"
-        Me.txtConnection.Size = New System.Drawing.Size(136, 20)
+        Me.txtConnection.Size = New System.Drawing.Size(126, 20)
         Me.txtConnection.Text = ""
         '
         'ProgressBar1
         '
-        Me.ProgressBar1.Location = New System.Drawing.Point(2, 562)
+        Me.ProgressBar1.Location = New System.Drawing.Point(2, 582)
         Me.ProgressBar1.Name = "ProgressBar1"
-        Me.ProgressBar1.Size = New System.Drawing.Size(136, 16)
+        Me.ProgressBar1.Size = New System.Drawing.Size(126, 14)
         '
         'tabCtrlPanel
         '
@@ -847,16 +847,16 @@ Partial Public Class Main
         Me.tabCtrlPanel.Controls.Add(Me.gbButtonControl)
         Me.tabCtrlPanel.Controls.Add(Me.gbButtonActive)
         Me.tabCtrlPanel.Controls.Add(Me.TabLightBar)
-        Me.tabCtrlPanel.Location = New System.Drawing.Point(142, 64)
+        Me.tabCtrlPanel.Location = New System.Drawing.Point(132, 64)
         Me.tabCtrlPanel.Name = "tabCtrlPanel"
-        Me.tabCtrlPanel.Size = New System.Drawing.Size(658, 536)
+        Me.tabCtrlPanel.Size = New System.Drawing.Size(668, 536)
         '
         'gbButtonConfig
         '
         Me.gbButtonConfig.Controls.Add(Me.BtnCfgView)
         Me.gbButtonConfig.Location = New System.Drawing.Point(0, 0)
         Me.gbButtonConfig.Name = "gbButtonConfig"
-        Me.gbButtonConfig.Size = New System.Drawing.Size(420, 146)
+        Me.gbButtonConfig.Size = New System.Drawing.Size(430, 146)
         Me.gbButtonConfig.Text = "Button Configuration"
         '
         'BtnCfgView
@@ -864,7 +864,7 @@ Partial Public Class Main
         Me.BtnCfgView.Location = New System.Drawing.Point(6, 16)
         Me.BtnCfgView.Name = "BtnCfgView"
         Me.BtnCfgView.Nodes.AddRange(New System.Windows.Forms.TreeNode() {TreeNode1, TreeNode2, TreeNode3, TreeNode4, TreeNode5, TreeNode6, TreeNode7, TreeNode8, TreeNode9})
-        Me.BtnCfgView.Size = New System.Drawing.Size(408, 124)
+        Me.BtnCfgView.Size = New System.Drawing.Size(418, 124)
         '
         'gbButtonControl
         '
@@ -877,7 +877,7 @@ Partial Public Class Main
         Me.gbButtonControl.Controls.Add(Me.rbIgnTimer)
         Me.gbButtonControl.Controls.Add(Me.cmbTimer)
         Me.gbButtonControl.Controls.Add(Me.lblIgnTimer)
-        Me.gbButtonControl.Location = New System.Drawing.Point(424, 0)
+        Me.gbButtonControl.Location = New System.Drawing.Point(434, 0)
         Me.gbButtonControl.Name = "gbButtonControl"
         Me.gbButtonControl.Size = New System.Drawing.Size(234, 146)
         '
@@ -943,8 +943,8 @@ Partial Public Class Main
         '
         Me.lblIgnTimer.Location = New System.Drawing.Point(4, 100)
         Me.lblIgnTimer.Name = "lblIgnTimer"
-        Me.lblIgnTimer.Size = New System.Drawing.Size(226, 40)
-        Me.lblIgnTimer.Text = "The ignition timer runs after the ignition is turned off."
+        Me.lblIgnTimer.Size = New System.Drawing.Size(226, 17)
+        Me.lblIgnTimer.Text = "Time after the ignition is turned off"
         Me.lblIgnTimer.Visible = False
         '
         'gbButtonActive
@@ -957,7 +957,7 @@ Partial Public Class Main
         Me.gbButtonActive.Controls.Add(Me.btn14)
         Me.gbButtonActive.Controls.Add(Me.btn15)
         Me.gbButtonActive.Controls.Add(Me.gbSWActivate)
-        Me.gbButtonActive.Location = New System.Drawing.Point(424, 0)
+        Me.gbButtonActive.Location = New System.Drawing.Point(434, 0)
         Me.gbButtonActive.Name = "gbButtonActive"
         Me.gbButtonActive.Size = New System.Drawing.Size(234, 146)
         Me.gbButtonActive.Text = "Active Buttons"
@@ -1065,7 +1065,7 @@ Partial Public Class Main
         Me.TabLightBar.Controls.Add(Me.TabPage8)
         Me.TabLightBar.Location = New System.Drawing.Point(0, 148)
         Me.TabLightBar.Name = "TabLightBar"
-        Me.TabLightBar.Size = New System.Drawing.Size(658, 388)
+        Me.TabLightBar.Size = New System.Drawing.Size(668, 388)
         '
         'TabPage1
         '
@@ -1076,7 +1076,7 @@ Partial Public Class Main
         Me.TabPage1.Controls.Add(Me.txtWhiteLightOff)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage1.Size = New System.Drawing.Size(660, 362)
         Me.TabPage1.Text = "Lightbar"
         '
         'lblLightBar
@@ -1306,7 +1306,7 @@ Partial Public Class Main
         Me.TabPage2.Controls.Add(Me.gbSSWSig)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
-        Me.TabPage2.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage2.Size = New System.Drawing.Size(660, 362)
         Me.TabPage2.Text = "Signal Master"
         '
         'gbSMTypes
@@ -1772,7 +1772,7 @@ Partial Public Class Main
         Me.TabPage3.Controls.Add(Me.gbHornControl)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage3.Size = New System.Drawing.Size(660, 362)
         Me.TabPage3.Text = "Siren"
         '
         'gbSirenSSP3000
@@ -1797,15 +1797,15 @@ Partial Public Class Main
         Me.gbSirenSSP3000.Controls.Add(Me.cbFutura)
         Me.gbSirenSSP3000.Controls.Add(Me.cbRadio)
         Me.gbSirenSSP3000.Controls.Add(Me.cbStandBy)
-        Me.gbSirenSSP3000.Location = New System.Drawing.Point(3, 3)
+        Me.gbSirenSSP3000.Location = New System.Drawing.Point(3, 2)
         Me.gbSirenSSP3000.Name = "gbSirenSSP3000"
-        Me.gbSirenSSP3000.Size = New System.Drawing.Size(172, 356)
+        Me.gbSirenSSP3000.Size = New System.Drawing.Size(172, 359)
         Me.gbSirenSSP3000.Text = "Siren Tones"
         '
         'cbWail
         '
         Me.cbWail.AutoCheck = False
-        Me.cbWail.Location = New System.Drawing.Point(8, 16)
+        Me.cbWail.Location = New System.Drawing.Point(8, 15)
         Me.cbWail.Name = "cbWail"
         Me.cbWail.Size = New System.Drawing.Size(158, 16)
         Me.cbWail.Text = "Wail"
@@ -1813,7 +1813,7 @@ Partial Public Class Main
         'cbYelp
         '
         Me.cbYelp.AutoCheck = False
-        Me.cbYelp.Location = New System.Drawing.Point(8, 33)
+        Me.cbYelp.Location = New System.Drawing.Point(8, 32)
         Me.cbYelp.Name = "cbYelp"
         Me.cbYelp.Size = New System.Drawing.Size(158, 16)
         Me.cbYelp.Text = "Yelp"
@@ -1821,7 +1821,7 @@ Partial Public Class Main
         'cbPriority
         '
         Me.cbPriority.AutoCheck = False
-        Me.cbPriority.Location = New System.Drawing.Point(8, 50)
+        Me.cbPriority.Location = New System.Drawing.Point(8, 49)
         Me.cbPriority.Name = "cbPriority"
         Me.cbPriority.Size = New System.Drawing.Size(158, 16)
         Me.cbPriority.Text = "Priority"
@@ -1829,7 +1829,7 @@ Partial Public Class Main
         'cbManual
         '
         Me.cbManual.AutoCheck = False
-        Me.cbManual.Location = New System.Drawing.Point(8, 67)
+        Me.cbManual.Location = New System.Drawing.Point(8, 66)
         Me.cbManual.Name = "cbManual"
         Me.cbManual.Size = New System.Drawing.Size(158, 16)
         Me.cbManual.Text = "Manual"
@@ -1837,7 +1837,7 @@ Partial Public Class Main
         'cbAirHorn
         '
         Me.cbAirHorn.AutoCheck = False
-        Me.cbAirHorn.Location = New System.Drawing.Point(8, 84)
+        Me.cbAirHorn.Location = New System.Drawing.Point(8, 83)
         Me.cbAirHorn.Name = "cbAirHorn"
         Me.cbAirHorn.Size = New System.Drawing.Size(158, 16)
         Me.cbAirHorn.Text = "Air Horn"
@@ -1845,7 +1845,7 @@ Partial Public Class Main
         'cbHiLow
         '
         Me.cbHiLow.AutoCheck = False
-        Me.cbHiLow.Location = New System.Drawing.Point(8, 101)
+        Me.cbHiLow.Location = New System.Drawing.Point(8, 100)
         Me.cbHiLow.Name = "cbHiLow"
         Me.cbHiLow.Size = New System.Drawing.Size(158, 16)
         Me.cbHiLow.Text = "Hi/Low"
@@ -1853,7 +1853,7 @@ Partial Public Class Main
         'cbWailCoastDown
         '
         Me.cbWailCoastDown.AutoCheck = False
-        Me.cbWailCoastDown.Location = New System.Drawing.Point(8, 118)
+        Me.cbWailCoastDown.Location = New System.Drawing.Point(8, 117)
         Me.cbWailCoastDown.Name = "cbWailCoastDown"
         Me.cbWailCoastDown.Size = New System.Drawing.Size(158, 16)
         Me.cbWailCoastDown.Text = "Wail Coast Down"
@@ -1861,7 +1861,7 @@ Partial Public Class Main
         'cbYelpCoastDown
         '
         Me.cbYelpCoastDown.AutoCheck = False
-        Me.cbYelpCoastDown.Location = New System.Drawing.Point(8, 135)
+        Me.cbYelpCoastDown.Location = New System.Drawing.Point(8, 134)
         Me.cbYelpCoastDown.Name = "cbYelpCoastDown"
         Me.cbYelpCoastDown.Size = New System.Drawing.Size(158, 16)
         Me.cbYelpCoastDown.Text = "Yelp Coast Down"
@@ -1869,7 +1869,7 @@ Partial Public Class Main
         'cbPriorityCoastDown
         '
         Me.cbPriorityCoastDown.AutoCheck = False
-        Me.cbPriorityCoastDown.Location = New System.Drawing.Point(8, 152)
+        Me.cbPriorityCoastDown.Location = New System.Drawing.Point(8, 151)
         Me.cbPriorityCoastDown.Name = "cbPriorityCoastDown"
         Me.cbPriorityCoastDown.Size = New System.Drawing.Size(158, 16)
         Me.cbPriorityCoastDown.Text = "Priority Coast Down"
@@ -1877,7 +1877,7 @@ Partial Public Class Main
         'cbHiLowCoastDown
         '
         Me.cbHiLowCoastDown.AutoCheck = False
-        Me.cbHiLowCoastDown.Location = New System.Drawing.Point(8, 169)
+        Me.cbHiLowCoastDown.Location = New System.Drawing.Point(8, 168)
         Me.cbHiLowCoastDown.Name = "cbHiLowCoastDown"
         Me.cbHiLowCoastDown.Size = New System.Drawing.Size(158, 16)
         Me.cbHiLowCoastDown.Text = "Hi/Low Coast Down"
@@ -1885,7 +1885,7 @@ Partial Public Class Main
         'cbManualCoastDown
         '
         Me.cbManualCoastDown.AutoCheck = False
-        Me.cbManualCoastDown.Location = New System.Drawing.Point(8, 186)
+        Me.cbManualCoastDown.Location = New System.Drawing.Point(8, 185)
         Me.cbManualCoastDown.Name = "cbManualCoastDown"
         Me.cbManualCoastDown.Size = New System.Drawing.Size(158, 16)
         Me.cbManualCoastDown.Text = "Manual Coast Down"
@@ -1893,7 +1893,7 @@ Partial Public Class Main
         'cbUnitrolWail
         '
         Me.cbUnitrolWail.AutoCheck = False
-        Me.cbUnitrolWail.Location = New System.Drawing.Point(8, 203)
+        Me.cbUnitrolWail.Location = New System.Drawing.Point(8, 202)
         Me.cbUnitrolWail.Name = "cbUnitrolWail"
         Me.cbUnitrolWail.Size = New System.Drawing.Size(158, 16)
         Me.cbUnitrolWail.Text = "Unitrol Wail"
@@ -1901,7 +1901,7 @@ Partial Public Class Main
         'cbUnitrolYelp
         '
         Me.cbUnitrolYelp.AutoCheck = False
-        Me.cbUnitrolYelp.Location = New System.Drawing.Point(8, 220)
+        Me.cbUnitrolYelp.Location = New System.Drawing.Point(8, 219)
         Me.cbUnitrolYelp.Name = "cbUnitrolYelp"
         Me.cbUnitrolYelp.Size = New System.Drawing.Size(158, 16)
         Me.cbUnitrolYelp.Text = "Unitrol Yelp"
@@ -1909,7 +1909,7 @@ Partial Public Class Main
         'cbUnitrolAirHorn
         '
         Me.cbUnitrolAirHorn.AutoCheck = False
-        Me.cbUnitrolAirHorn.Location = New System.Drawing.Point(8, 237)
+        Me.cbUnitrolAirHorn.Location = New System.Drawing.Point(8, 236)
         Me.cbUnitrolAirHorn.Name = "cbUnitrolAirHorn"
         Me.cbUnitrolAirHorn.Size = New System.Drawing.Size(158, 16)
         Me.cbUnitrolAirHorn.Text = "Unitrol Air Horn"
@@ -1917,7 +1917,7 @@ Partial Public Class Main
         'cbUnitrolHiLo
         '
         Me.cbUnitrolHiLo.AutoCheck = False
-        Me.cbUnitrolHiLo.Location = New System.Drawing.Point(8, 254)
+        Me.cbUnitrolHiLo.Location = New System.Drawing.Point(8, 253)
         Me.cbUnitrolHiLo.Name = "cbUnitrolHiLo"
         Me.cbUnitrolHiLo.Size = New System.Drawing.Size(158, 16)
         Me.cbUnitrolHiLo.Text = "Unitrol Hi/Low"
@@ -1925,7 +1925,7 @@ Partial Public Class Main
         'cbUnitrolUltraHiLo
         '
         Me.cbUnitrolUltraHiLo.AutoCheck = False
-        Me.cbUnitrolUltraHiLo.Location = New System.Drawing.Point(8, 271)
+        Me.cbUnitrolUltraHiLo.Location = New System.Drawing.Point(8, 270)
         Me.cbUnitrolUltraHiLo.Name = "cbUnitrolUltraHiLo"
         Me.cbUnitrolUltraHiLo.Size = New System.Drawing.Size(158, 16)
         Me.cbUnitrolUltraHiLo.Text = "Unitrol Ultra Hi/Low"
@@ -1933,7 +1933,7 @@ Partial Public Class Main
         'cbUnitrolHetro
         '
         Me.cbUnitrolHetro.AutoCheck = False
-        Me.cbUnitrolHetro.Location = New System.Drawing.Point(8, 288)
+        Me.cbUnitrolHetro.Location = New System.Drawing.Point(8, 287)
         Me.cbUnitrolHetro.Name = "cbUnitrolHetro"
         Me.cbUnitrolHetro.Size = New System.Drawing.Size(158, 16)
         Me.cbUnitrolHetro.Text = "Unitrol Hetro"
@@ -1941,7 +1941,7 @@ Partial Public Class Main
         'cbFutura
         '
         Me.cbFutura.AutoCheck = False
-        Me.cbFutura.Location = New System.Drawing.Point(8, 305)
+        Me.cbFutura.Location = New System.Drawing.Point(8, 304)
         Me.cbFutura.Name = "cbFutura"
         Me.cbFutura.Size = New System.Drawing.Size(158, 16)
         Me.cbFutura.Text = "Futura"
@@ -1949,7 +1949,7 @@ Partial Public Class Main
         'cbRadio
         '
         Me.cbRadio.AutoCheck = False
-        Me.cbRadio.Location = New System.Drawing.Point(8, 322)
+        Me.cbRadio.Location = New System.Drawing.Point(8, 321)
         Me.cbRadio.Name = "cbRadio"
         Me.cbRadio.Size = New System.Drawing.Size(158, 16)
         Me.cbRadio.Text = "Radio"
@@ -1957,7 +1957,7 @@ Partial Public Class Main
         'cbStandBy
         '
         Me.cbStandBy.AutoCheck = False
-        Me.cbStandBy.Location = New System.Drawing.Point(8, 339)
+        Me.cbStandBy.Location = New System.Drawing.Point(8, 338)
         Me.cbStandBy.Name = "cbStandBy"
         Me.cbStandBy.Size = New System.Drawing.Size(158, 16)
         Me.cbStandBy.Text = "Standby"
@@ -2020,7 +2020,7 @@ Partial Public Class Main
         Me.gbSirenControl.Controls.Add(Me.cbSDependentDisable)
         Me.gbSirenControl.Location = New System.Drawing.Point(187, 20)
         Me.gbSirenControl.Name = "gbSirenControl"
-        Me.gbSirenControl.Size = New System.Drawing.Size(170, 95)
+        Me.gbSirenControl.Size = New System.Drawing.Size(178, 95)
         Me.gbSirenControl.Text = "Siren Control"
         Me.gbSirenControl.Visible = False
         '
@@ -2029,7 +2029,7 @@ Partial Public Class Main
         Me.cbSirenDependent.AutoCheck = False
         Me.cbSirenDependent.Location = New System.Drawing.Point(8, 20)
         Me.cbSirenDependent.Name = "cbSirenDependent"
-        Me.cbSirenDependent.Size = New System.Drawing.Size(156, 17)
+        Me.cbSirenDependent.Size = New System.Drawing.Size(166, 17)
         Me.cbSirenDependent.Text = "Siren Dependent"
         '
         'cbHornRingTransfer
@@ -2037,7 +2037,7 @@ Partial Public Class Main
         Me.cbHornRingTransfer.AutoCheck = False
         Me.cbHornRingTransfer.Location = New System.Drawing.Point(8, 42)
         Me.cbHornRingTransfer.Name = "cbHornRingTransfer"
-        Me.cbHornRingTransfer.Size = New System.Drawing.Size(156, 17)
+        Me.cbHornRingTransfer.Size = New System.Drawing.Size(166, 17)
         Me.cbHornRingTransfer.Text = "Horn Ring Transfer"
         '
         'cbSDependentDisable
@@ -2045,7 +2045,7 @@ Partial Public Class Main
         Me.cbSDependentDisable.AutoCheck = False
         Me.cbSDependentDisable.Location = New System.Drawing.Point(8, 64)
         Me.cbSDependentDisable.Name = "cbSDependentDisable"
-        Me.cbSDependentDisable.Size = New System.Drawing.Size(156, 17)
+        Me.cbSDependentDisable.Size = New System.Drawing.Size(166, 17)
         Me.cbSDependentDisable.Text = "Siren Dependent Disable"
         '
         'gbSirenInputControl
@@ -2055,7 +2055,7 @@ Partial Public Class Main
         Me.gbSirenInputControl.Controls.Add(Me.cbAlarm)
         Me.gbSirenInputControl.Location = New System.Drawing.Point(187, 20)
         Me.gbSirenInputControl.Name = "gbSirenInputControl"
-        Me.gbSirenInputControl.Size = New System.Drawing.Size(170, 95)
+        Me.gbSirenInputControl.Size = New System.Drawing.Size(170, 100)
         Me.gbSirenInputControl.Text = "Siren Input"
         Me.gbSirenInputControl.Visible = False
         '
@@ -2073,13 +2073,13 @@ Partial Public Class Main
         Me.txtSirenMute.Multiline = True
         Me.txtSirenMute.Name = "txtSirenMute"
         Me.txtSirenMute.ReadOnly = True
-        Me.txtSirenMute.Size = New System.Drawing.Size(154, 30)
+        Me.txtSirenMute.Size = New System.Drawing.Size(154, 34)
         Me.txtSirenMute.Text = "Mutes the siren while the input is active."
         '
         'cbAlarm
         '
         Me.cbAlarm.AutoCheck = False
-        Me.cbAlarm.Location = New System.Drawing.Point(8, 74)
+        Me.cbAlarm.Location = New System.Drawing.Point(8, 78)
         Me.cbAlarm.Name = "cbAlarm"
         Me.cbAlarm.Size = New System.Drawing.Size(154, 17)
         Me.cbAlarm.Text = "Alarm"
@@ -2087,7 +2087,7 @@ Partial Public Class Main
         'cbHRpowerup
         '
         Me.cbHRpowerup.AutoCheck = False
-        Me.cbHRpowerup.Location = New System.Drawing.Point(195, 125)
+        Me.cbHRpowerup.Location = New System.Drawing.Point(195, 130)
         Me.cbHRpowerup.Name = "cbHRpowerup"
         Me.cbHRpowerup.Size = New System.Drawing.Size(170, 17)
         Me.cbHRpowerup.Text = "Horn Ring On Power Up"
@@ -2170,7 +2170,7 @@ Partial Public Class Main
         Me.TabPage4.Controls.Add(Me.gbOffState)
         Me.TabPage4.Location = New System.Drawing.Point(4, 22)
         Me.TabPage4.Name = "TabPage4"
-        Me.TabPage4.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage4.Size = New System.Drawing.Size(660, 362)
         Me.TabPage4.Text = "Relay"
         '
         'gpRelay
@@ -2374,7 +2374,7 @@ Partial Public Class Main
         Me.TabPage5.Controls.Add(Me.gbExtRelayFunct)
         Me.TabPage5.Location = New System.Drawing.Point(4, 22)
         Me.TabPage5.Name = "TabPage5"
-        Me.TabPage5.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage5.Size = New System.Drawing.Size(660, 362)
         Me.TabPage5.Text = "External Relay"
         '
         'cbExtActivateFlash
@@ -2544,7 +2544,7 @@ Partial Public Class Main
         Me.TabPage6.Controls.Add(Me.TabILSControl)
         Me.TabPage6.Location = New System.Drawing.Point(4, 22)
         Me.TabPage6.Name = "TabPage6"
-        Me.TabPage6.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage6.Size = New System.Drawing.Size(660, 362)
         Me.TabPage6.Text = "ILS System"
         '
         'TabILSControl
@@ -2940,7 +2940,7 @@ Partial Public Class Main
         Me.TabPage7.Controls.Add(Me.gbSpecSMRear)
         Me.TabPage7.Location = New System.Drawing.Point(4, 22)
         Me.TabPage7.Name = "TabPage7"
-        Me.TabPage7.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage7.Size = New System.Drawing.Size(660, 362)
         Me.TabPage7.Text = "SpectraLux"
         '
         'cbspecFSM
@@ -3172,7 +3172,7 @@ Partial Public Class Main
         Me.TabPage8.Controls.Add(Me.gbSSP2000OffState)
         Me.TabPage8.Location = New System.Drawing.Point(4, 22)
         Me.TabPage8.Name = "TabPage8"
-        Me.TabPage8.Size = New System.Drawing.Size(650, 362)
+        Me.TabPage8.Size = New System.Drawing.Size(660, 362)
         Me.TabPage8.Text = "Relay"
         '
         'gp2Relay
