@@ -14,6 +14,7 @@ Imports System.Reflection
 <Assembly: AssemblyCopyright("Copyright (c) 2017 BRAREVIA")>
 <Assembly: AssemblyTrademark("")>
 <Assembly: AssemblyCulture("")>
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("Tests")>
 
 ' Version information for an assembly consists of the following four values:
 '

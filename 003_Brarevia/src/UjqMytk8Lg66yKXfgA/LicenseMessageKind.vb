@@ -1,0 +1,8 @@
+Namespace UjqMytk8Lg66yKXfgA
+Friend Enum LicenseMessageKind As Integer
+
+    InvalidLicense = 0
+    LicenseExpired = 1
+
+End Enum
+End Namespace
