@@ -12,4 +12,6 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:$(cat "$fd")
 fi
 cd 001_project1/src/bin/Release/net48
+# Mono maps the program's C:\Messages paths to this folder but does not create it.
+mkdir -p "C:/Messages/Logs"
 exec mono project1.exe

@@ -179,6 +179,8 @@ Partial Public Class Main
     End Sub
 
     Private Sub formLoad_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' Handled once: Mono raises Shown again when the form is shown at the end of this handler.
+        RemoveHandler Me.Shown, AddressOf formLoad_Shown
         ' The form is hidden while it is resized.
         Me.Hide()
         'Position form in the center of the screen.
