@@ -101,7 +101,7 @@ Partial Public Class Main
         Else
             ' Creates the defaults file when it is missing, so a later start takes the read
             ' branch.
-            File.Create(_Defaults)
+            File.Create(_Defaults).Close()
         End If
 
         ' Add event handler for the application's ApplicationExit event

@@ -1,0 +1,172 @@
+Imports System.IO
+Imports project1
+Imports Interop
+Imports UjqMytk8Lg66yKXfgA
+
+' The program's main form, reached through its default instance as the modules reach it, shown as the
+' program shows it and driven through its controls' own events. Each test closes the form, so the next
+' one starts a new instance; the resize library's licence message at load is closed by Dialogs.
+Public Class MainTests
+
+    ' The program's own path; under Mono it is the C:/Messages/Logs folder beside the tests.
+    Private Const DataTxt As String = "C:\Messages\Logs\Data.txt"
+
+    ' Shows the form, runs a job on it while message boxes are closed, and closes it.
+    Private Shared Sub WithMain(job As Action(Of Main, Dialogs))
+        Using d As New Dialogs()
+            Dim m As Main = project1.My.MyProject.Forms.Main
+            m.Show()
+            Application.DoEvents()
+            Try
+                job(m, d)
+            Finally
+                m.Close()
+            End Try
+        End Using
+    End Sub
+
+    ' A click on a check box: Control.OnClick is what a mouse click runs.
+    Private Shared Sub ClickOn(box As CheckBox)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Texts(nodes As TreeNodeCollection) As String()
+        Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
+    End Function
+
+    Private Shared Function TabNames(m As Main) As String()
+        Return m.TabLightBar.TabPages.Cast(Of TabPage)().Select(Function(p) p.Name).ToArray()
+    End Function
+
+    ' The load reads Default_SSP3000.ssc: a caption and a control byte put into the file show on the
+    ' button and in allData, and the 255 of the other buttons is read as 0.
+    <Fact>
+    Public Sub TheProgramStartsOnDefaultSSP3000()
+        Dim file As String = Path.Combine(Application.StartupPath, "Default_SSP3000.ssc")
+        Dim shipped As Byte() = IO.File.ReadAllBytes(file)
+        IO.File.WriteAllText(file, IO.File.ReadAllText(file).
+            Replace("<Button1>Relay 1</Button1>", "<Button1>Takedown</Button1>").
+            Replace("<PIDBtn>1</PIDBtn><CtrlBtn>255</CtrlBtn>", "<PIDBtn>1</PIDBtn><CtrlBtn>2</CtrlBtn>"))
+        Try
+            WithMain(
+                Sub(m, d)
+                    Assert.Equal({LicenseMessages.GetLicenseMessage(LicenseMessageKind.InvalidLicense)}, d.Texts)
+                    Assert.True(m.Visible)
+                    Assert.Equal("Default_SSP3000.ssc", m.btnFSLogo.TextDescrCB.Text)
+                    Assert.Equal("Takedown", m.btnRelay1.Text)
+                    Assert.Equal("SSW 1", m.btnSlideSW1.Text)
+                    Assert.Equal(CByte(2), Module1.allData(1).CTRLBtn)
+                    Assert.Equal(CByte(0), Module1.allData(2).CTRLBtn)
+                    Assert.Equal("SSP3000", m.controlHeadType)
+                    Assert.Equal({"Button Control", "Control Head", "Lightbar", "Signal Master", "Siren", "Relay", "External Relay", "ILS System", "SpectraLux"}, Texts(m.BtnCfgView.Nodes))
+                    Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage4", "TabPage5", "TabPage6", "TabPage7"}, TabNames(m))
+                End Sub)
+        Finally
+            IO.File.WriteAllBytes(file, shipped)
+        End Try
+    End Sub
+
+    ' A function ticked on a button is stored when another button is picked, and picking the first
+    ' button again shows it in the tree and ticks its box.
+    <Fact>
+    Public Sub PickingAButtonShowsItsOwnFunctions()
+        WithMain(
+            Sub(m, d)
+                m.btnRelay1.PerformClick()
+                m.cmbLBControl.SelectedIndex = 2
+                ClickOn(m.cbTD)
+                m.btnRelay2.PerformClick()
+                Assert.Equal("Relay 2", m.gbButtonConfig.Text)
+                Assert.Empty(m.BtnCfgView.Nodes(2).Nodes)
+                Assert.False(m.cbTD.Checked)
+
+                m.btnRelay1.PerformClick()
+                Assert.Equal("Relay 1", m.gbButtonConfig.Text)
+                Assert.Equal({"Takedowns"}, Texts(m.BtnCfgView.Nodes(2).Nodes))
+                Assert.True(m.cbTD.Checked)
+                Assert.Equal(CByte(113), Module1.allData(4).MIDhd)
+            End Sub)
+    End Sub
+
+    ' A lightbar box adds its leaf when ticked (its handler reads the box after the click); a siren
+    ' box sets itself and greys the other tones. Unticking removes the leaf and undoes both.
+    <Fact>
+    Public Sub TickingAFunctionAddsItToTheTreeAndUntickingRemovesIt()
+        WithMain(
+            Sub(m, d)
+                m.btnRelay1.PerformClick()
+                m.cmbLBControl.SelectedIndex = 2
+                ClickOn(m.cbTD)
+                ClickOn(m.cbWail)
+                Assert.Equal({"Takedowns"}, Texts(m.BtnCfgView.Nodes(2).Nodes))
+                Assert.Equal({"Wail"}, Texts(m.BtnCfgView.Nodes(4).Nodes))
+                Assert.True(m.cbTD.Checked)
+                Assert.True(m.cbWail.Checked)
+                Assert.False(m.cbYelp.Enabled)
+
+                ClickOn(m.cbTD)
+                ClickOn(m.cbWail)
+                Assert.Empty(m.BtnCfgView.Nodes(2).Nodes)
+                Assert.Empty(m.BtnCfgView.Nodes(4).Nodes)
+                Assert.False(m.cbTD.Checked)
+                Assert.False(m.cbWail.Checked)
+                Assert.True(m.cbYelp.Enabled)
+                Assert.Equal(0, m.funcPosition)
+            End Sub)
+    End Sub
+
+    ' On a first start, which creates Data.txt, the lightbar models act as one group: a model ticked
+    ' is written to Data.txt and chosen in the lightbar list, the one ticked before is unticked, and
+    ' unticking empties the file.
+    <Fact>
+    Public Sub ALightbarModelIsWrittenToDataTxt()
+        Dim before As Byte() = If(File.Exists(DataTxt), File.ReadAllBytes(DataTxt), Nothing)
+        File.Delete(DataTxt)
+        Try
+            WithMain(
+                Sub(m, d)
+                    m.ValorToolStripMenuItem.PerformClick()
+                    Assert.Equal("Valor", File.ReadAllText(DataTxt))
+                    Assert.Equal(5, m.cmbLBControl.SelectedIndex)
+
+                    m.LegendToolStripMenuItem.PerformClick()
+                    Assert.Equal("Legend", File.ReadAllText(DataTxt))
+                    Assert.Equal(2, m.cmbLBControl.SelectedIndex)
+                    Assert.False(m.ValorToolStripMenuItem.Checked)
+
+                    m.LegendToolStripMenuItem.PerformClick()
+                    Assert.Equal("", File.ReadAllText(DataTxt))
+                    Assert.Equal(0, m.cmbLBControl.SelectedIndex)
+                End Sub)
+        Finally
+            If before Is Nothing Then File.Delete(DataTxt) Else File.WriteAllBytes(DataTxt, before)
+        End Try
+    End Sub
+
+    ' Each head's default file sets its head: SSP2000 has its own relay tab, PA300-CN has no relay
+    ' root or tab, and SSP3000 brings the first layout back.
+    <Fact>
+    Public Sub LoadingEachHeadsDefaultSwitchesTabsAndTreeRoots()
+        WithMain(
+            Sub(m, d)
+                m.LoadDefaultSSP2000ToolStripMenuItem.PerformClick()
+                Assert.Equal("Default_SSP2000.ssc", m.btnFSLogo.TextDescrCB.Text)
+                Assert.Equal("SSP2000", m.controlHeadType)
+                Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage5", "TabPage6", "TabPage7", "TabPage8"}, TabNames(m))
+                Assert.Equal(9, m.BtnCfgView.Nodes.Count)
+                Assert.Equal("Relay", m.BtnCfgView.Nodes(5).Text)
+
+                m.LoadDefaultPA300CNToolStripMenuItem.PerformClick()
+                Assert.Equal("Default_PA300-CN.ssc", m.btnFSLogo.TextDescrCB.Text)
+                Assert.Equal("PA300-CN", m.controlHeadType)
+                Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage5", "TabPage6", "TabPage7"}, TabNames(m))
+                Assert.Equal({"Button Control", "Control Head", "Lightbar", "Signal Master", "Siren", "External Relay", "ILS System", "SpectraLux"}, Texts(m.BtnCfgView.Nodes))
+
+                m.LoadDefaultSSP3000ToolStripMenuItem.PerformClick()
+                Assert.Equal("Default_SSP3000.ssc", m.btnFSLogo.TextDescrCB.Text)
+                Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage4", "TabPage5", "TabPage6", "TabPage7"}, TabNames(m))
+                Assert.Equal(9, m.BtnCfgView.Nodes.Count)
+                Assert.Equal("Relay", m.BtnCfgView.Nodes(5).Text)
+            End Sub)
+    End Sub
+End Class
