@@ -50,9 +50,10 @@ Partial Module DataTree
 
         ' Outputs are read from index 1 through ArraySize, and index 0 is not scanned.
         For i = 1 To ArraySize
-            ' Each output has ten function slots, 0 through 9. All of them are checked, so a match
-            ' in any slot marks the function as used.
-            For j = 0 To 9
+            ' Each output has ten function slots, 0 through 9, slide switch 3 twenty, 0 through 19;
+            ' record 27 holds only slide switch 3's off records. A match in any slot marks the
+            ' function as used.
+            For j = 0 To If(i = 3, 19, If(i = 27, -1, 9))
                 ' Every match needs functMID 115. functPID 112 selects the siren tones and
                 ' standby, while 114, 124 and 125 with data 1 select radio, cycle lights and brake
                 ' lights. Some functions take two data values: wail is 64 or 66, yelp is 32 or 34,

@@ -72,6 +72,7 @@ Partial Public Class Main
                 Dim treePos As Integer = CBILS_System
                 ilsfPosition = cmbILSFPattern.SelectedIndex
                 Dim childdatatext As String = "ILS Front Pattern " & ilsfPosition
+                ILSParent = ILSType
 
                 FunctArrayIndex(treePos, ILSParent, childdatatext)
 
@@ -108,6 +109,7 @@ Partial Public Class Main
                 Dim treePos As Integer = CBILS_System
                 ilsfPosition = cmbILSFIntersection.SelectedIndex
                 Dim childdatatext As String = "ILS Front Intersection " & ilsfPosition
+                ILSParent = ILSType
 
                 FunctArrayIndex(treePos, ILSParent, childdatatext)
 
@@ -135,6 +137,7 @@ Partial Public Class Main
         End If
 
         If cbILSFDimming.CheckState = 0 Then
+            ILSParent = ILSType
             treeChildData = "ILS Front Dimming"
 
             FunctArrayIndex(treePos, ILSParent, treeChildData)
@@ -163,6 +166,7 @@ Partial Public Class Main
         End If
 
         If cbILSFLCutOff.CheckState = 0 Then
+            ILSParent = ILSType
             treeChildData = "ILS Front Light Cutoff"
 
             FunctArrayIndex(treePos, ILSParent, treeChildData)
@@ -189,6 +193,7 @@ Partial Public Class Main
         End If
 
         If cbILSFlashingTD.CheckState = 0 Then
+            ILSParent = ILSType
             treeChildData = "ILS Flashing Takedown"
 
             FunctArrayIndex(treePos, ILSParent, treeChildData)
@@ -215,6 +220,7 @@ Partial Public Class Main
         End If
 
         If cbILSFWhiteCutOff.CheckState = 0 Then
+            ILSParent = ILSType
             treeChildData = "ILS White Light Cutoff"
 
             FunctArrayIndex(treePos, ILSParent, treeChildData)

@@ -147,6 +147,7 @@ Partial Public Class Main
 
         ArrayPosition = 17 'Set ArrayPosition = SignalMaster
         FunctionQty = 4
+        dataOffPos = 10
         TabLightBar.SelectTab(1)
 
         LCROStepPosition1 = 0
@@ -209,6 +210,7 @@ Partial Public Class Main
 
         ArrayPosition = 18 'Warning
         FunctionQty = 4
+        dataOffPos = 10
         TabLightBar.SelectTab(1)
 
         SigStepFlag1 = 0
@@ -620,6 +622,7 @@ Partial Public Class Main
         functionQty = 10
         ArrayPosition = 25 'Set ArrayPosition = HornRing
         FunctPosition = 0
+        dataOffPos = 10
         allData(ArrayPosition).PIDBtnNum = 25
         allData(ArrayPosition).MIDhd = 113
         gbButtonConfig.Text = btnHornRing.Text

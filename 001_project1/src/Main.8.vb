@@ -479,12 +479,14 @@ Partial Public Class Main
             findString = "Latitude W/Flashing ends"
             SearchTree()
         Else
-            ' Clears the stored function data of buttons 17 and 18 in turn. ArrayPosition is left
-            ' at 18 afterwards.
+            ' Clears the stored function data of buttons 17 and 18 in turn, then returns to the
+            ' shown button.
+            Dim shownButton As Integer = ArrayPosition
             ArrayPosition = 17
             DataControl.ClearFunctData()
             ArrayPosition = 18
             DataControl.ClearFunctData()
+            ArrayPosition = shownButton
             ClearLatitude()
             SearchSet = True
             findString = "Latitude"
@@ -507,12 +509,14 @@ Partial Public Class Main
             findString = "Latitude"
             SearchTree()
         Else
-            ' Clears the stored function data of buttons 17 and 18 in turn. ArrayPosition is left
-            ' at 18 afterwards.
+            ' Clears the stored function data of buttons 17 and 18 in turn, then returns to the
+            ' shown button.
+            Dim shownButton As Integer = ArrayPosition
             ArrayPosition = 17
             DataControl.ClearFunctData()
             ArrayPosition = 18
             DataControl.ClearFunctData()
+            ArrayPosition = shownButton
             ClearLatitude()
             SearchSet = True
             findString = "Latitude W/Flashing ends"

@@ -366,29 +366,29 @@ Partial Public Class Main
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Private WithEvents gbSSP2000RelayFunct As System.Windows.Forms.GroupBox
-    Private WithEvents rbSSP2000_300FPM As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000_90FPM As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000_200FPM As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000_120FPM As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000_75FPM As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000SteadyOn As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000_300FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000_90FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000_200FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000_120FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000_75FPM As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000SteadyOn As System.Windows.Forms.RadioButton
     Private WithEvents gp2Relay As System.Windows.Forms.GroupBox
     Private WithEvents lblSSP2000_2AOut As System.Windows.Forms.Label
-    Private WithEvents cbSSP2000LBH2Relay As System.Windows.Forms.CheckedListBox
+    Friend WithEvents cbSSP2000LBH2Relay As System.Windows.Forms.CheckedListBox
     Private WithEvents Label8 As System.Windows.Forms.Label
-    Private WithEvents cbSSP2000LBHLRelay As System.Windows.Forms.CheckedListBox
+    Friend WithEvents cbSSP2000LBHLRelay As System.Windows.Forms.CheckedListBox
     Private WithEvents lblSSP2000HiLo As System.Windows.Forms.Label
-    Private WithEvents cbSSP2000LBHRelay As System.Windows.Forms.CheckedListBox
+    Friend WithEvents cbSSP2000LBHRelay As System.Windows.Forms.CheckedListBox
     Private WithEvents Label13 As System.Windows.Forms.Label
     Private WithEvents gbSSP2000OffState As System.Windows.Forms.GroupBox
-    Private WithEvents rbSSP2KOpenOff As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2KOpenOff As System.Windows.Forms.RadioButton
     Private WithEvents RadioButton4 As System.Windows.Forms.RadioButton
     Private WithEvents gbSSP2000PhaseAB As System.Windows.Forms.GroupBox
-    Private WithEvents rbSSP2000PhaseB As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000PhaseA As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000PhaseB As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000PhaseA As System.Windows.Forms.RadioButton
     Private WithEvents gbSSP2000ActiveHiLo As System.Windows.Forms.GroupBox
-    Private WithEvents rbSSP2000ActiveLo As System.Windows.Forms.RadioButton
-    Private WithEvents rbSSP2000ActiveHi As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000ActiveLo As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSSP2000ActiveHi As System.Windows.Forms.RadioButton
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
 
     'Required by the Windows Form Designer

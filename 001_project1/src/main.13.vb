@@ -10,6 +10,8 @@ Partial Public Class Main
     ''' after clearing the previous one.
     ''' </summary>
     Private Sub cmbSIFZCruiseLight_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSIFZCruiseLight.SelectedIndexChanged
+        treePos = CBILS_System
+        ILSParent = "Front SIFZ"
         Select Case cmbSIFZCruiseLight.SelectedIndex
 
             Case 0
@@ -29,8 +31,6 @@ Partial Public Class Main
                 ' clearcbILSCruise runs before treeChildData is overwritten with the new name.
                 clearcbILSCruise()
                 treeChildData = "Cruise Light 1"
-                ' treePos and ILSParent are not set in this handler, so the entry goes under
-                ' whatever position and parent the last handler stored.
                 FunctArrayIndex(treePos, ILSParent, treeChildData)
                 ' cbILSFCruise is checked whether or not overLoadBTN is set; only CheckBoxEnable
                 ' depends on it.
