@@ -3,8 +3,8 @@ Imports System.Runtime
 Public Class ConnWizardPage2
     Private Sub cbCorrect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCorrect.Click
         Dim ping_got As Boolean = False
-        ' Pings only this fixed address, blocking the form until a reply or timeout.
-        ping_got = My.Computer.Network.Ping("169.254.1.1")
+        ' Pings only the control head's address, blocking the form until a reply or timeout.
+        ping_got = My.Computer.Network.Ping(My.Settings.ControlHeadAddress)
 
 
         If ping_got = True Then

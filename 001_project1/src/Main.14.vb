@@ -279,7 +279,7 @@ Partial Public Class Main
     End Sub
     ''' <summary>
     ''' Runs the connection check once every 20 ticks. isConnected changes only when an Ethernet
-    ''' adapter lists the fixed gateway address; otherwise it keeps the result of the previous poll.
+    ''' adapter has the control head's address as gateway; otherwise it keeps the result of the previous poll.
     ''' </summary>
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         Dim ping4Flag As Boolean
@@ -300,12 +300,12 @@ Partial Public Class Main
                     Dim gateway As GatewayIPAddressInformation
                     For Each gateway In adapter.GetIPProperties.GatewayAddresses
                         ipHost = gateway.Address.ToString
-                        If ipHost <> "169.254.1.1" Then
+                        If ipHost <> My.Settings.ControlHeadAddress Then
                         Else
                             If My.Computer.Network.IsAvailable Then
                                 ' ping4Flag stays False when no network is available, which
                                 ' reports the head as not connected.
-                                ping4Flag = My.Computer.Network.Ping("169.254.1.1")
+                                ping4Flag = My.Computer.Network.Ping(My.Settings.ControlHeadAddress)
                             End If
 
                             If ping4Flag = True Then

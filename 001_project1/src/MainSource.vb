@@ -364,8 +364,8 @@ Partial Public Class Main
         ' corner.
         Dim destY As Integer
         Me.MenuStrip1.Enabled = False
-        ConnectionWizard.Show()
-        ConnectionWizard.SetDesktopLocation(destX, destY)
+        ConnWizardPage1.Show()
+        ConnWizardPage1.SetDesktopLocation(destX, destY)
         destX += 30
         destY += 30
         Timer3.Start()

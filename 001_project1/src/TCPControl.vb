@@ -34,7 +34,7 @@ Module TCPControl
                 Dim TCP_Client As New System.Net.Sockets.TcpClient
                 Dim theAddress As System.Net.IPAddress
 
-                theAddress = System.Net.IPAddress.Parse("169.254.1.1")
+                theAddress = System.Net.IPAddress.Parse(My.Settings.ControlHeadAddress)
                 Try
                     returnValue = TCP_Client.Client.BeginConnect(theAddress, 9760, requestCallBack, state)
                     TCP_Client.SendBufferSize = 33
@@ -235,7 +235,7 @@ Module TCPControl
                 Dim TCP_Client As New System.Net.Sockets.TcpClient
                 Dim theAddress As System.Net.IPAddress
 
-                theAddress = System.Net.IPAddress.Parse("169.254.1.1")
+                theAddress = System.Net.IPAddress.Parse(My.Settings.ControlHeadAddress)
 
                 Try
                     returnValue = TCP_Client.Client.BeginConnect(theAddress, 9760, requestCallBack, state)
@@ -429,7 +429,7 @@ Module TCPControl
                 Dim TCP_Client As New System.Net.Sockets.TcpClient
                 Dim theAddress As System.Net.IPAddress
 
-                theAddress = System.Net.IPAddress.Parse("169.254.1.1")
+                theAddress = System.Net.IPAddress.Parse(My.Settings.ControlHeadAddress)
                 Try
                     returnValue = TCP_Client.Client.BeginConnect(theAddress, 9760, requestCallBack, state)
                     TCP_Client.SendBufferSize = 33
@@ -579,7 +579,7 @@ Module TCPControl
                 Dim TCP_Client As New System.Net.Sockets.TcpClient
                 Dim theAddress As System.Net.IPAddress
 
-                theAddress = System.Net.IPAddress.Parse("169.254.1.1")
+                theAddress = System.Net.IPAddress.Parse(My.Settings.ControlHeadAddress)
                 Try
                     returnValue = TCP_Client.Client.BeginConnect(theAddress, 9760, requestCallBack, state)
                     TCP_Client.SendBufferSize = 33
@@ -715,7 +715,7 @@ Module TCPControl
                 TCP_Client.ReceiveTimeout = 300
                 Dim theAddress As System.Net.IPAddress
 
-                theAddress = System.Net.IPAddress.Parse("169.254.1.1")
+                theAddress = System.Net.IPAddress.Parse(My.Settings.ControlHeadAddress)
 
                 Try
                     returnValue = TCP_Client.Client.BeginConnect(theAddress, 9760, requestCallBack, state)
