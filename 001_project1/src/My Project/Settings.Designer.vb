@@ -19,16 +19,13 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("169.254.1.1")>  _
-        Public Property ControlHeadAddress() As String
+        Public ReadOnly Property ControlHeadAddress() As String
             Get
                 Return CType(Me("ControlHeadAddress"),String)
             End Get
-            Set
-                Me("ControlHeadAddress") = value
-            End Set
         End Property
     End Class
 End Namespace
