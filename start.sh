@@ -47,6 +47,8 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:$(cat "$fd")
 fi
 cd 001_project1/src/bin/Release/net48
+# Mono maps the program's C:\Messages paths to this folder but does not create it.
+mkdir -p "C:/Messages/Logs"
 # The control head's address: the program's setting ControlHeadAddress in project1.exe.config.
 sed -i "/\"ControlHeadAddress\"/,/<\/value>/s#<value>.*</value>#<value>$address</value>#" project1.exe.config
 $inhead mono "$head" "$address" 9760 "$revision" & headpid=$!
