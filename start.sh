@@ -3,7 +3,8 @@
 # stand-in control head (stubs/ControlHead). As root the stand-in runs in a network namespace at 198.18.0.1
 # and the program in another one whose default route goes via that address, so that the program's
 # connection poll finds the head as its Ethernet adapter's gateway. Where namespaces can't be made, both
-# run on 127.0.0.1 and the poll does not find the head. The stand-in answers the identity request with
+# run on 127.0.0.1, where the poll does not find the head but the Communication menu's Test, Update and
+# Download items reach it. The stand-in answers the identity request with
 # CONTROL_HEAD_REVISION (default "Control Head Rev 1.0.0.0 01").
 set -eu
 cd "$(dirname "$0")"
@@ -37,7 +38,7 @@ else
   cleanup
   echo "start.sh: network namespaces can't be made here (they need root and ip netns), so the stand-in control" \
     "head runs on 127.0.0.1; the program's connection poll looks for the head as an Ethernet adapter's gateway" \
-    "and does not find it there." >&2
+    "and does not find it there; the Communication menu's own Test, Update and Download items reach it." >&2
   address=127.0.0.1 inhead="" inprog=""
 fi
 if [ -z "${DISPLAY:-}" ]; then
