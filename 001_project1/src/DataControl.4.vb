@@ -372,12 +372,18 @@ Partial Module DataControl
                     Next
                 Else
                     Dim childCode As FunctCode = Nothing
-                    For Each rate As Boolean In New Boolean() {True, False}
-                        For Each child As TreeNode In node.Nodes
-                            If FindCode(child.Text, childCode, number) AndAlso (childCode.Kind = FunctKind.RelayRate) = rate Then RelayPid(child.Text)
-                        Next
+                    Dim rated As Boolean = False
+                    For Each child As TreeNode In node.Nodes
+                        If FindCode(child.Text, childCode, number) AndAlso childCode.Kind = FunctKind.RelayRate Then
+                            RelayPid(child.Text)
+                            rated = True
+                        End If
+                    Next
+                    For Each child As TreeNode In node.Nodes
+                        If rated AndAlso FindCode(child.Text, childCode, number) AndAlso childCode.Kind = FunctKind.RelayBit Then RelayPid(child.Text)
                     Next
                 End If
+                ' ExtRelayPid leaves FunctPosition, and so does RelayPid for an unfinished relay.
                 If Main.FunctPosition = pos Then Main.FunctPosition += 1
             Case FunctKind.Record, FunctKind.Numbered, FunctKind.Pattern
                 If code.Kind = FunctKind.Pattern Then
