@@ -72,7 +72,7 @@ Partial Module DataControl
     ''' front signal master, &amp;H78 discrete, &amp;H7D/&amp;H7E rear lower/upper ILS, &amp;H86 rear CN
     ''' SignalMaster (SignalMaster.vb), &amp;H79-&amp;H7B ILS (ILSSystem.vb), 124/128 relays (RelayPid).
     ''' Chosen where no file gives one: 113 PIDs &amp;H10-&amp;H14, siren PIDs 113, 115, 117 and the
-    ''' horn ring switch (123) values, lightbar PID &amp;H20, ILS PID &amp;H22, &amp;H7C Front SIFZ,
+    ''' horn ring switch (123) values, lightbar PID &amp;H20, ILS PID &amp;H22, &amp;H7F Front SIFZ,
     ''' &amp;H85 front CN SignalMaster, &amp;H59 with the source's MID for the button 17 sources, &amp;H81
     ''' external relay and the CTRLBtn modes.
     ''' </summary>
@@ -227,7 +227,7 @@ Partial Module DataControl
             ' ILS sections (groups 2 front, 3 rear lower, 4 rear upper); the front options that both
             ' Front ILS and Front SIFZ offer take the section's MID.
             AddCode("Front ILS", 7, &H79, 0, 0, .cbFILS, FunctKind.Parent, 2)
-            AddCode("Front SIFZ", 7, &H7C, 0, 0, .cbSIFZ, FunctKind.Parent, 2)
+            AddCode("Front SIFZ", 7, &H7F, 0, 0, .cbSIFZ, FunctKind.Parent, 2)
             AddCode("Rear Lower ILS", 7, &H7A, 0, 0, .cbRLowerILS, FunctKind.Parent, 3)
             AddCode("Rear Upper ILS", 7, &H7B, 0, 0, .cbRUpperILS, FunctKind.Parent, 4)
             AddCode("ILS Front Dimming", 7, 0, &H65, 1, .cbILSFDimming, , 2)
@@ -242,12 +242,12 @@ Partial Module DataControl
             AddCode("ILS Takedown", 7, &H79, &H42, 1, .cbILSTakeDown, , 2)
             AddCode("ILS SteadyBurn", 7, &H79, &H30, 1, .cbILSSteadyBurn, , 2)
             AddCode("ILS Cruise Light", 7, &H79, &H31, 1, .cbILSFCruise, , 2)
-            AddCode("Scene Light ", 7, &H7C, &H46, 0, .cbScene, FunctKind.Numbered, 2, , .cmbSIFZScene)
-            AddCode("Scene Left ", 7, &H7C, &H48, 0, .cbILSSceneLeft, FunctKind.Numbered, 2, , .cmbSIFZSceneL)
-            AddCode("Scene Right ", 7, &H7C, &H47, 0, .cbILSSceneRight, FunctKind.Numbered, 2, , .cmbSIFZSceneRight)
-            AddCode("Takedown ", 7, &H7C, &H42, 0, .cbILSTakeDown, FunctKind.Numbered, 2, , .cmbSIFZTD)
-            AddCode("SteadyBurn ", 7, &H7C, &H30, 0, .cbILSSteadyBurn, FunctKind.Numbered, 2, , .cmbSIFZSteadyBurn)
-            AddCode("Cruise Light ", 7, &H7C, &H31, 0, .cbILSFCruise, FunctKind.Numbered, 2, , .cmbSIFZCruiseLight)
+            AddCode("Scene Light ", 7, &H7F, &H46, 0, .cbScene, FunctKind.Numbered, 2, , .cmbSIFZScene)
+            AddCode("Scene Left ", 7, &H7F, &H48, 0, .cbILSSceneLeft, FunctKind.Numbered, 2, , .cmbSIFZSceneL)
+            AddCode("Scene Right ", 7, &H7F, &H47, 0, .cbILSSceneRight, FunctKind.Numbered, 2, , .cmbSIFZSceneRight)
+            AddCode("Takedown ", 7, &H7F, &H42, 0, .cbILSTakeDown, FunctKind.Numbered, 2, , .cmbSIFZTD)
+            AddCode("SteadyBurn ", 7, &H7F, &H30, 0, .cbILSSteadyBurn, FunctKind.Numbered, 2, , .cmbSIFZSteadyBurn)
+            AddCode("Cruise Light ", 7, &H7F, &H31, 0, .cbILSFCruise, FunctKind.Numbered, 2, , .cmbSIFZCruiseLight)
             AddCode("ILS RearL Dimming", 7, &H7A, &H65, 1, .cbILSRLDimming, , 3)
             AddCode("ILS RearL Light Cutoff", 7, &H7A, &H62, 1, .cbILSRLCutOff, , 3)
             AddCode("ILS RearL Work Light", 7, &H7A, &H45, 1, .cbILSRLWorkLight, , 3)
