@@ -66,25 +66,29 @@ Public Class MainTests
         End Try
     End Sub
 
-    ' A function ticked on a button is stored when another button is picked, and picking the first
-    ' button again shows it in the tree and ticks its box.
+    ' A pick names the button, opens the tabs (the configuration now counts as changed) and shows the
+    ' controls of the button's kind: a slide switch its active-button toggles, the horn ring the siren
+    ' tab with its horn controls.
     <Fact>
-    Public Sub PickingAButtonShowsItsOwnFunctions()
+    Public Sub PickingAButtonShowsItsKindsControls()
         WithMain(
             Sub(m, d)
-                m.btnRelay1.PerformClick()
-                m.cmbLBControl.SelectedIndex = 2
-                ClickOn(m.cbTD)
-                m.btnRelay2.PerformClick()
-                Assert.Equal("Relay 2", m.gbButtonConfig.Text)
-                Assert.Empty(m.BtnCfgView.Nodes(2).Nodes)
-                Assert.False(m.cbTD.Checked)
+                Assert.False(m.tabCtrlPanel.Enabled)
+                m.btnSlideSW1.PerformClick()
+                Assert.Equal("SSW 1", m.gbButtonConfig.Text)
+                Assert.True(m.tabCtrlPanel.Enabled)
+                Assert.True(m.configChange)
+                Assert.True(m.gbButtonActive.Visible)
+                Assert.False(m.gbButtonControl.Visible)
+                Assert.Equal(1, Module1.ArrayPosition)
+                Assert.Equal(CByte(113), Module1.allData(1).MIDhd)
 
-                m.btnRelay1.PerformClick()
-                Assert.Equal("Relay 1", m.gbButtonConfig.Text)
-                Assert.Equal({"Takedowns"}, Texts(m.BtnCfgView.Nodes(2).Nodes))
-                Assert.True(m.cbTD.Checked)
-                Assert.Equal(CByte(113), Module1.allData(4).MIDhd)
+                m.btnHornRing.PerformClick()
+                Assert.Equal("Horn Ring", m.gbButtonConfig.Text)
+                Assert.Equal(2, m.TabLightBar.SelectedIndex)
+                Assert.True(m.gbHornControl.Visible)
+                Assert.False(m.gbButtonActive.Visible)
+                Assert.Equal(25, Module1.ArrayPosition)
             End Sub)
     End Sub
 
