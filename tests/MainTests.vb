@@ -119,6 +119,24 @@ Public Class MainTests
             End Sub)
     End Sub
 
+    ' Exit, answered Yes to "save changes?", saves a configuration opened under its own name.
+    <Fact>
+    Public Sub ExitSavesTheChangedConfigurationWhenAskedTo()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "exit-save.ssc")
+        IO.File.Delete(file)
+        Using d As New Dialogs(DialogResult.Yes)
+            Dim m As Main = project1.My.MyProject.Forms.Main
+            m.Show()
+            m.fileName = file
+            m.btnRelay1.PerformClick()
+            ClickOn(m.cbTD)
+            m.ExitToolStripMenuItem.PerformClick()
+            Assert.Contains("Do you want to save changes to configuration?", d.Texts)
+            Assert.False(m.Visible)
+        End Using
+        Assert.Contains("<BtnFuncMID>114</BtnFuncMID><BtnFuncPID>66</BtnFuncPID>", Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(file), "\s", ""))
+    End Sub
+
     ' On a first start, which creates Data.txt, the lightbar models act as one group: a model ticked
     ' is written to Data.txt and chosen in the lightbar list, the one ticked before is unticked, and
     ' unticking empties the file.

@@ -350,6 +350,8 @@ Partial Public Class Main
             Response = MsgBox(Msg, Style, Title)
             If Response = MsgBoxResult.Yes Then
                 myDocuments = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+                ' Any other file is saved as Save saves it.
+                If fileName <> Application.StartupPath & "\Default.ssc" And fileName <> "" Then SaveToolStripMenuItem_Click(sender, e)
                 ' Plain string equality with the startup folder plus "\Default.ssc". The same file
                 ' reached by another spelling of its path does not match.
                 If fileName = Application.StartupPath & "\Default.ssc" Then
@@ -558,6 +560,8 @@ Partial Public Class Main
             Response = MsgBox(Msg, Style, Title)
             If Response = MsgBoxResult.Yes Then
                 myDocuments = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+                ' Any other file is saved as Save saves it.
+                If fileName <> Application.StartupPath & "\Default.ssc" And fileName <> "" Then SaveToolStripMenuItem_Click(sender, e)
                 If fileName = Application.StartupPath & "\Default.ssc" Then
                     Msg = "Trying to overwrite protected default configuration"
                     Style = MsgBoxStyle.Critical
