@@ -1,0 +1,127 @@
+Imports project1
+
+' The exchanges with the control head (TCPControl.vb), called as the menu handlers and the connection poll
+' call them, against the stand-in control head (stubs/ControlHead) on 127.0.0.1.
+Public Class ControlHeadTests
+    Implements IDisposable
+
+    Private head As Process
+
+    Public Sub New()
+        project1.My.Settings("ControlHeadAddress") = "127.0.0.1"
+    End Sub
+
+    ' Starts the stand-in beside the tests and waits for its first line, which it writes once it listens.
+    Private Sub StartHead(revision As String)
+        Dim info As New ProcessStartInfo("mono", "ControlHead.exe 127.0.0.1 9760 """ & revision & """")
+        info.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        head = Process.Start(info)
+        head.StandardOutput.ReadLine()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If head IsNot Nothing Then
+            head.Kill()
+            head.WaitForExit()
+            head.Dispose()
+        End If
+        project1.My.MyProject.Forms.Main = Nothing
+    End Sub
+
+    ' Byte k of record n: every value 0-255 occurs, those from &H80 up too.
+    Private Shared Function Value(n As Integer, k As Integer) As Byte
+        Return CByte((n * 88 + k) Mod 256)
+    End Function
+
+    <Fact>
+    Public Sub UpdateThenDownloadReturnsTheTableAndTheName()
+        StartHead("Control Head Rev 1.0.0.0 01")
+        Dim form As Main = project1.My.MyProject.Forms.Main
+        For n As Integer = 1 To ArraySize
+            allData(n).MIDhd = Value(n, 0)
+            allData(n).PIDBtnNum = Value(n, 1)
+            allData(n).CTRLBtn = Value(n, 2)
+            allData(n).TMRBtn = Value(n, 3)
+            allData(n).CHKSum = Value(n, 4)
+            allData(n).Reserve1 = Value(n, 5)
+            allData(n).Reserve2 = Value(n, 6)
+            allData(n).Reserve3 = Value(n, 7)
+            ReDim allData(n).strData(20)
+            For i As Integer = 0 To 19
+                allData(n).strData(i).functMID = Value(n, 8 + 4 * i)
+                allData(n).strData(i).functPID = Value(n, 9 + 4 * i)
+                allData(n).strData(i).functData = Value(n, 10 + 4 * i)
+                allData(n).strData(i).functckSum = Value(n, 11 + 4 * i)
+            Next
+        Next
+        form.displayName = "Patrol_SSP3000.ssc"
+
+        Using d As New Dialogs()
+            TCPFunction("Send_TCP")
+            TCPFunction("Send_FileName")
+            Assert.Equal({"Updated Control Head Configuration Complete"}, d.Texts)
+        End Using
+
+        For n As Integer = 1 To ArraySize
+            allData(n) = New ButtonData()
+        Next
+        form.displayName = ""
+        form.TextBox2.Text = ""
+        Using d As New Dialogs()
+            TCPFunction("Receive_TCP")
+            TCPFunction("Receive_Filname")
+            Assert.Equal({"Download Control Head Configuration Complete"}, d.Texts)
+        End Using
+
+        ' Receive_TCP puts its own checksum in CHKSum (TotalUploadCkSum), so that byte is left out.
+        For n As Integer = 1 To ArraySize
+            Dim b As ButtonData = allData(n)
+            Assert.Equal({Value(n, 0), Value(n, 1), Value(n, 2), Value(n, 3), Value(n, 5), Value(n, 6), Value(n, 7)},
+                         {b.MIDhd, b.PIDBtnNum, b.CTRLBtn, b.TMRBtn, b.Reserve1, b.Reserve2, b.Reserve3})
+            For i As Integer = 0 To 19
+                Assert.Equal({Value(n, 8 + 4 * i), Value(n, 9 + 4 * i), Value(n, 10 + 4 * i), Value(n, 11 + 4 * i)},
+                             {b.strData(i).functMID, b.strData(i).functPID, b.strData(i).functData, CByte(b.strData(i).functckSum)})
+            Next
+        Next
+        Assert.Equal("Patrol_SSP3000.ssc", form.displayName)
+        Assert.StartsWith("Control Pad Was Last Programmed On: " & Environment.NewLine, form.TextBox2.Text)
+    End Sub
+
+    ' A head of the second generation; the loaded configuration is already of its model, so no defaults
+    ' are loaded.
+    <Theory>
+    <InlineData("01", "SSP3000")>
+    <InlineData("02", "PA300-CN")>
+    <InlineData("03", "SSP2000")>
+    Public Sub IdentitySetsTheHeadTypeOfTheModelCode(code As String, type As String)
+        StartHead("Control Head Rev 2.0.0.0 " & code)
+        Dim form As Main = project1.My.MyProject.Forms.Main
+        form.controlHeadType = type
+        form.connectionControlHDType = ""
+        Using New Dialogs()
+            TCPFunction("Receive_Revision")
+        End Using
+        Assert.Equal(type, form.connectionControlHDType)
+        Assert.True(form.errorFlag)
+    End Sub
+
+    <Fact>
+    Public Sub StoppedHeadGivesTheConnectionError()
+        Dim form As Main = project1.My.MyProject.Forms.Main
+        For Each job As String In {"Send_TCP", "Receive_TCP"}
+            form.txtConnection.Text = ""
+            form.MenuStrip1.Enabled = False
+            TCPFunction(job)
+            Assert.Equal("Unable To Download Configuration. Please Check Network Connection.", form.txtConnection.Text)
+            Assert.True(form.MenuStrip1.Enabled)
+        Next
+        ' The poll's identity request shows its own box and asks no more.
+        Using d As New Dialogs()
+            TCPFunction("Receive_Revision")
+            Assert.Equal({"Unable to establish connection !!!"}, d.Texts)
+        End Using
+        Assert.True(form.errorFlag)
+    End Sub
+End Class
