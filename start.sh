@@ -5,14 +5,14 @@
 # connection poll finds the head as its Ethernet adapter's gateway. Where namespaces can't be made, both
 # run on 127.0.0.1, where the poll does not find the head but the Communication menu's Test, Update and
 # Download items reach it. The stand-in answers the identity request with
-# CONTROL_HEAD_REVISION (default "Control Head Rev 1.0.0.0 01").
+# CONTROL_HEAD_REVISION (default "Control Head Rev 2.0.0.0 01").
 set -eu
 cd "$(dirname "$0")"
 locale -a 2>/dev/null | grep -qi '^en_US.iso88591$' || localedef -i en_US -f ISO-8859-1 en_US.ISO-8859-1
 export LANG=en_US.ISO-8859-1 MONO_IOMAP=all
 dotnet build 001_project1/src/project1.vbproj -c Release -v q -nologo
 dotnet build stubs/ControlHead/ControlHead.vbproj -c Release -v q -nologo
-revision=${CONTROL_HEAD_REVISION:-Control Head Rev 1.0.0.0 01}
+revision=${CONTROL_HEAD_REVISION:-Control Head Rev 2.0.0.0 01}
 head=$PWD/stubs/ControlHead/bin/Release/net48/ControlHead.exe
 nshead=ch-head-$$ nsprog=ch-prog-$$
 pids=""

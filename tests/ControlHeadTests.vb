@@ -37,7 +37,7 @@ Public Class ControlHeadTests
 
     <Fact>
     Public Sub UpdateThenDownloadReturnsTheTableAndTheName()
-        StartHead("Control Head Rev 1.0.0.0 01")
+        StartHead("Control Head Rev 2.0.0.0 01")
         Dim form As Main = project1.My.MyProject.Forms.Main
         For n As Integer = 1 To ArraySize
             allData(n).MIDhd = Value(n, 0)
@@ -104,6 +104,7 @@ Public Class ControlHeadTests
             TCPFunction("Receive_Revision")
         End Using
         Assert.Equal(type, form.connectionControlHDType)
+        Assert.Equal("Control Head Rev 2.0", form.chRevision)
         Assert.True(form.errorFlag)
     End Sub
 

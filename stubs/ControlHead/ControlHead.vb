@@ -6,7 +6,7 @@
 '   SEC 04  read table:  sends the kept table, padded with blank records to 32 (all blank before a write)
 '   SEC 08  read name:   sends the kept text (nothing before a write)
 '   SEC 09  identity:    sends the revision string given on the command line
-' Usage: mono ControlHead.exe ADDRESS PORT REVISION, e.g. 127.0.0.1 9760 "Control Head Rev 1.0.0.0 01"
+' Usage: mono ControlHead.exe ADDRESS PORT REVISION, e.g. 127.0.0.1 9760 "Control Head Rev 2.0.0.0 01"
 Module ControlHead
 
     Const RecordSize As Integer = 88
