@@ -125,4 +125,35 @@ Public Class ControlHeadTests
         End Using
         Assert.True(form.errorFlag)
     End Sub
+
+    ' Refresh Connection pings the head at the set address, shows that it answered, and lets the next
+    ' poll identify the head again.
+    <Fact>
+    Public Sub RefreshConnectionFindsTheHeadAndLetsThePollAskAgain()
+        Dim form As Main = project1.My.MyProject.Forms.Main
+        form.errorFlag = True
+        form.RefreshConnectionMenuItem.PerformClick()
+        Assert.Equal("Control head found at 127.0.0.1", project1.My.MyProject.Forms.NetworkScan.lblResult.Text)
+        Assert.False(form.errorFlag)
+        Assert.True(form.MenuStrip1.Enabled)
+        project1.My.MyProject.Forms.NetworkScan.Close()
+    End Sub
+
+    ' The Wizard opens its first page; a choice enables Next, which opens the second page, whose Correct
+    ' button pings the head.
+    <Fact>
+    Public Sub TheWizardLeadsToThePingOfTheHead()
+        Dim forms = project1.My.MyProject.Forms
+        forms.Main.WizardToolStripMenuItem.PerformClick()
+        Assert.True(forms.ConnWizardPage1.Visible)
+        Assert.False(forms.ConnWizardPage1.btnNext.Enabled)
+        forms.ConnWizardPage1.rbCorrect.Checked = True
+        forms.ConnWizardPage1.btnNext.PerformClick()
+        Assert.True(forms.ConnWizardPage2.Visible)
+        Using d As New Dialogs()
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(forms.ConnWizardPage2.cbCorrect, {EventArgs.Empty})
+            Assert.Equal({"Control head is connected"}, d.Texts)
+        End Using
+        Assert.False(forms.ConnWizardPage2.Visible)
+    End Sub
 End Class
