@@ -151,7 +151,7 @@ Public Class ControlHeadTests
         forms.ConnWizardPage1.btnNext.PerformClick()
         Assert.True(forms.ConnWizardPage2.Visible)
         Using d As New Dialogs()
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(forms.ConnWizardPage2.cbCorrect, {EventArgs.Empty})
+            ClickOn(forms.ConnWizardPage2.cbCorrect)
             Assert.Equal({"Control head is connected"}, d.Texts)
         End Using
         Assert.False(forms.ConnWizardPage2.Visible)

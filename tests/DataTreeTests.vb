@@ -25,9 +25,8 @@ Public Class DataTreeTests
     End Property
 
     Private Shared Sub Click(ctl As Control)
-        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        If TypeOf ctl Is ButtonBase Then GetType(Control).GetMethod("OnClick", flags).Invoke(ctl, {EventArgs.Empty})
-        GetType(Control).GetMethod("OnMouseClick", flags).Invoke(ctl, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        If TypeOf ctl Is ButtonBase Then ClickOn(ctl)
+        Raise(ctl, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
     End Sub
 
     Private Shared Sub ClickItem(list As CheckedListBox, item As Integer)

@@ -25,11 +25,6 @@ Public Class MainTests
         End Using
     End Sub
 
-    ' A click on a check box: Control.OnClick is what a mouse click runs.
-    Private Shared Sub ClickOn(box As CheckBox)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {EventArgs.Empty})
-    End Sub
-
     Private Shared Function Texts(nodes As TreeNodeCollection) As String()
         Return nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
     End Function

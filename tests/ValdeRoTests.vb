@@ -1,11 +1,4 @@
-Imports System.Reflection
-
 Public Class ValdeRoTests
-
-    ' Raises the mouse events as a click on the control does.
-    Private Shared Sub Raise(target As Control, name As String, args As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, New Object() {args})
-    End Sub
 
     <Fact>
     Public Sub RightClickEditsTheCaptionAndLosingFocusWritesIt()
