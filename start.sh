@@ -50,6 +50,10 @@ fi
 cd 001_project1/src/bin/Release/net48
 # Mono maps the program's C:\Messages paths to this folder but does not create it.
 mkdir -p "C:/Messages/Logs"
+# File.Exists does not map the path of the default lightbar's file, so a link under its literal name
+# lets the program find the file that its reads and writes reach.
+touch "C:/Messages/Logs/Data.txt"
+ln -sfn "C:/Messages/Logs/Data.txt" 'C:\Messages\Logs\Data.txt'
 # The control head's address: the program's setting ControlHeadAddress in project1.exe.config.
 sed -i "/\"ControlHeadAddress\"/,/<\/value>/s#<value>.*</value>#<value>$address</value>#" project1.exe.config
 $inhead mono "$head" "$address" 9760 "$revision" & headpid=$!

@@ -89,6 +89,27 @@ Public Class ControlHeadTests
         Assert.StartsWith("Control Pad Was Last Programmed On: " & Environment.NewLine, form.TextBox2.Text)
     End Sub
 
+    ' Test sends the table with the button being edited, and End Testing leaves that button's records
+    ' to the next pick.
+    <Fact>
+    Public Sub TestSendsTheShownButtonAndEndTestingKeepsIt()
+        StartHead("Control Head Rev 2.0.0.0 01")
+        Dim form As Main = project1.My.MyProject.Forms.Main
+        Using d As New Dialogs()
+            form.Show()
+            ClickOn(form.btnRelay2)
+            ClickOn(form.cbYelp)
+            form.TestControlHeadConfigurationToolStripMenuItem.PerformClick()
+            form.btnEndTesting.PerformClick()
+            ClickOn(form.btnRelay1)
+            Assert.Equal(CByte(&H20), allData(5).strData(0).functData)
+            allData(5) = New ButtonData()
+            TCPFunction("Receive_TCP")
+            form.Close()
+        End Using
+        Assert.Equal({CByte(115), CByte(112), CByte(&H20)}, {allData(5).strData(0).functMID, allData(5).strData(0).functPID, allData(5).strData(0).functData})
+    End Sub
+
     ' A head of the second generation; the loaded configuration is already of its model, so no defaults
     ' are loaded.
     <Theory>

@@ -208,6 +208,22 @@ Public Class DataTreeTests
         Assert.False(F.exclusiveStandBy)
     End Sub
 
+    ' Save right after Cancel Changes writes the button's last committed functions.
+    <Fact>
+    Public Sub SaveAfterCancelChangesKeepsTheButton()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "cancel-changes.ssc")
+        Click(F.btnRelay1)
+        Click(F.cbWail)
+        Click(F.btnRelay2)
+        Click(F.btnRelay1)
+        Click(F.btnEsc)
+        F.fileName = file
+        F.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal({115, 112, &H40}, Record(4, 0))
+        Assert.Contains("<BtnFuncMID>115</BtnFuncMID><BtnFuncPID>112</BtnFuncPID><BtnFuncDATA>64</BtnFuncDATA>", Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(file), "\s", ""))
+        IO.File.Delete(file)
+    End Sub
+
     ' Unticking Latitude clears buttons 17 and 18 but leaves the shown button the one edited.
     <Fact>
     Public Sub LatitudeLeavesTheSignalMasterButtonShown()

@@ -1,5 +1,6 @@
-' Closes the message boxes that the code under test shows, and records their texts. Under Mono a message
-' box is a form of its own, so a timer on the test's thread finds it in Application.OpenForms.
+' Closes the message boxes that the code under test shows, and records their texts; a file dialog is
+' cancelled. Under Mono each is a form of its own, so a timer on the test's thread finds it in
+' Application.OpenForms.
 Public Class Dialogs
     Implements IDisposable
 
@@ -17,6 +18,9 @@ Public Class Dialogs
             If f.GetType().Name = "MessageBoxForm" Then
                 Texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)))
                 f.DialogResult = _answer
+                f.Close()
+            ElseIf f.GetType().Name = "DialogForm" Then
+                f.DialogResult = DialogResult.Cancel
                 f.Close()
             End If
         Next

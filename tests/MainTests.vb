@@ -12,8 +12,8 @@ Public Class MainTests
     Private Const DataTxt As String = "C:\Messages\Logs\Data.txt"
 
     ' Shows the form, runs a job on it while message boxes are closed, and closes it.
-    Private Shared Sub WithMain(job As Action(Of Main, Dialogs))
-        Using d As New Dialogs()
+    Private Shared Sub WithMain(job As Action(Of Main, Dialogs), Optional answer As DialogResult = DialogResult.OK)
+        Using d As New Dialogs(answer)
             Dim m As Main = project1.My.MyProject.Forms.Main
             m.Show()
             Application.DoEvents()
@@ -177,6 +177,8 @@ Public Class MainTests
                 Assert.Equal("Default_PA300-CN.ssc", m.btnFSLogo.TextDescrCB.Text)
                 Assert.Equal("PA300-CN", m.controlHeadType)
                 Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage5", "TabPage6", "TabPage7"}, TabNames(m))
+                ' A second PA300-CN file, read while PA300-CN is the head, keeps the roots.
+                m.LoadBlankPA300CNConfigurationToolStripMenuItem.PerformClick()
                 Assert.Equal({"Button Control", "Control Head", "Lightbar", "Signal Master", "Siren", "External Relay", "ILS System", "SpectraLux"}, Texts(m.BtnCfgView.Nodes))
 
                 m.LoadDefaultSSP3000ToolStripMenuItem.PerformClick()
@@ -184,6 +186,57 @@ Public Class MainTests
                 Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage4", "TabPage5", "TabPage6", "TabPage7"}, TabNames(m))
                 Assert.Equal(9, m.BtnCfgView.Nodes.Count)
                 Assert.Equal("Relay", m.BtnCfgView.Nodes(5).Text)
+            End Sub)
+    End Sub
+
+    ' A cancelled save dialog writes nothing, though another dialog was given a name before, and the
+    ' configuration keeps its file name.
+    <Fact>
+    Public Sub CancellingASaveDialogWritesNothing()
+        Dim other As String = Path.Combine(Path.GetTempPath(), "cancelled.ssc")
+        File.Delete(other)
+        WithMain(
+            Sub(m, d)
+                Dim shown As String = m.fileName
+                m.SaveFileDialog1.FileName = other
+                m.btnRelay1.PerformClick()
+                m.SaveAsToolStripMenuItem.PerformClick()
+                Assert.False(File.Exists(other))
+                Assert.Equal(shown, m.fileName)
+                Assert.Equal("Default_SSP3000.ssc", m.btnFSLogo.TextDescrCB.Text)
+            End Sub)
+    End Sub
+
+    ' A file of 27 buttons is a 1.0 file: converted, it hides Aux 1-4; the next 2.0 file shows them again.
+    <Fact>
+    Public Sub AuxButtonsComeBackAfterAConvertedFile()
+        Dim old As String = Path.Combine(Path.GetTempPath(), "version1.ssc")
+        File.WriteAllText(old, Text.RegularExpressions.Regex.Replace(File.ReadAllText(Path.Combine(Application.StartupPath, "Blank_SSP3000.ssc")),
+                                                                      "<Button(2[89]|3[012])>.*?</Button\1>", "", Text.RegularExpressions.RegexOptions.Singleline))
+        WithMain(
+            Sub(m, d)
+                m.fileName = old
+                m.openFlag = True
+                m.saveData()
+                XMLControl.XMLRead()
+                Assert.False(m.btnAux1.Visible)
+                m.VersionOneFlag = False
+                m.LoadDefaultSSP3000ToolStripMenuItem.PerformClick()
+                Assert.True(m.btnAux1.Visible And m.btnAux4.Visible)
+            End Sub, DialogResult.Yes)
+        File.Delete(old)
+    End Sub
+
+    ' On relays 6-13 the siren message stays; the Sweep group, moved over it, is the one that takes a click.
+    <Fact>
+    Public Sub TheSweepGroupLiesOverTheSirenMessage()
+        WithMain(
+            Sub(m, d)
+                m.btnRelay6.PerformClick()
+                m.TabLightBar.SelectedTab = m.TabPage3
+                Assert.True(m.gbSiren.Visible And m.gbSweepControl.Visible)
+                Dim p As Point = m.TabPage3.PointToClient(m.cbAutoSweep.PointToScreen(New Point(3, 3)))
+                Assert.Same(m.gbSweepControl, m.TabPage3.GetChildAtPoint(p, GetChildAtPointSkip.Invisible))
             End Sub)
     End Sub
 End Class

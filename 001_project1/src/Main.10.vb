@@ -363,12 +363,13 @@ Partial Public Class Main
                     If Response = MsgBoxResult.Ok Then
                         SaveFileDialog1.InitialDirectory = myDocuments
                         SaveFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
+                        SaveFileDialog1.FileName = ""
                         SaveFileDialog1.ShowDialog()
 
-                        fileName = SaveFileDialog1.FileName
-                        ' fileName is already overwritten when this test runs. An empty dialog
-                        ' FileName returns without closing the window.
+                        ' A cancelled dialog leaves the cleared name empty and returns without
+                        ' closing the window.
                         If SaveFileDialog1.FileName = "" Then Exit Sub
+                        fileName = SaveFileDialog1.FileName
                         saveData()
                         XMLControl.XMLWrite()
                     End If
@@ -570,10 +571,11 @@ Partial Public Class Main
                     If Response = MsgBoxResult.Ok Then
                         SaveFileDialog1.InitialDirectory = myDocuments
                         SaveFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
+                        SaveFileDialog1.FileName = ""
                         SaveFileDialog1.ShowDialog()
 
-                        fileName = SaveFileDialog1.FileName
                         If SaveFileDialog1.FileName = "" Then Exit Sub
+                        fileName = SaveFileDialog1.FileName
                         saveData()
                         XMLControl.XMLWrite()
                     End If

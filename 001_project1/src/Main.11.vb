@@ -580,19 +580,19 @@ Partial Public Class Main
             If Response = MsgBoxResult.Ok Then
                 SaveFileDialog1.InitialDirectory = strDefaultPath
                 SaveFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
+                ' The name is cleared first so that a cancelled dialog leaves it empty and the
+                ' check below exits before the file name changes.
+                SaveFileDialog1.FileName = ""
                 SaveFileDialog1.ShowDialog()
+                If SaveFileDialog1.FileName = "" Then Exit Sub
                 fileName = SaveFileDialog1.FileName
 
-                If SaveFileDialog1.FileName = "" Then Exit Sub
                 displayName = Path.GetFileName(fileName)
                 btnFSLogo.TextDescrCB.Text = displayName
 
-                If saveFlag Then DataControl.ClearFunctData()
-                SearchSet = False
-                SearchTree()
-                ' Keep this order: SearchTree, then TotalCalcCkSum, then XMLWrite. The write
-                ' follows the checksum step.
-                DataControl.TotalCalcCkSum()
+                ' Keep this order: the shown button's tree, then XMLWrite. The write follows the
+                ' checksum step.
+                CommitButtonTree()
                 XMLControl.XMLWrite()
                 Exit Sub
             End If
@@ -605,10 +605,7 @@ Partial Public Class Main
             SaveFileDialog1.FileName = fileName
             displayName = Path.GetFileName(fileName)
             btnFSLogo.TextDescrCB.Text = displayName
-            SearchSet = False
-            If saveFlag Then DataControl.ClearFunctData()
-            SearchTree()
-            DataControl.TotalCalcCkSum()
+            CommitButtonTree()
             FunctPosition = 0
             XMLControl.XMLWrite()
 
@@ -636,10 +633,12 @@ Partial Public Class Main
 
         SaveFileDialog1.InitialDirectory = strDefaultPath
         SaveFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
+        ' Cleared first, as in the Open handler, so that a cancel leaves the file name as it is.
+        SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.FileName = "" Then Exit Sub
         fileName = SaveFileDialog1.FileName
 
-        If SaveFileDialog1.FileName = "" Then Exit Sub
 
         displayName = Path.GetFileName(fileName)
 
@@ -655,10 +654,7 @@ Partial Public Class Main
         displayName = Path.GetFileName(fileName)
         btnFSLogo.TextDescrCB.Text = displayName
 
-        SearchSet = False
-        If saveFlag Then DataControl.ClearFunctData()
-        SearchTree()
-        DataControl.TotalCalcCkSum()
+        CommitButtonTree()
         FunctPosition = 0
         XMLControl.XMLWrite()
 
@@ -712,9 +708,10 @@ Partial Public Class Main
 
                 MessageBox.Show("File Conversion Completed", "Updated Version: " + My.Application.Info.Version.ToString)
                 SaveFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
+                SaveFileDialog1.FileName = ""
                 SaveFileDialog1.ShowDialog()
-                fileName = SaveFileDialog1.FileName
                 If SaveFileDialog1.FileName = "" Then Exit Sub
+                fileName = SaveFileDialog1.FileName
 
                 displayName = Path.GetFileName(fileName)
                 btnFSLogo.TextDescrCB.Text = displayName

@@ -51,13 +51,18 @@ Partial Public Class Main
                     Me.btnInput3.Show()
                     Me.btnInput4.Show()
 
-                    ' The aux buttons are hidden only while VersionOneFlag is true. The PA300-CN
-                    ' case clears that flag.
+                    ' The aux buttons are hidden only while VersionOneFlag is true, and shown again
+                    ' for a file without it. The PA300-CN case clears that flag.
                     If VersionOneFlag = True Then
                         Me.btnAux1.Hide()
                         Me.btnAux2.Hide()
                         Me.btnAux3.Hide()
                         Me.btnAux4.Hide()
+                    Else
+                        Me.btnAux1.Show()
+                        Me.btnAux2.Show()
+                        Me.btnAux3.Show()
+                        Me.btnAux4.Show()
                     End If
 
 
@@ -125,12 +130,14 @@ Partial Public Class Main
                     Me.TabLightBar.TabPages.Add(Me.TabPage7)
 
 
-                    ' Node 5 must be the Relay node at this point. Once it is removed, the
-                    ' External Relay, ILS and SpectraLux nodes move down one index, which is why
-                    ' the CB indexes below are lowered by one.
+                    ' Node 5 is removed only while it is the Relay node, so loading PA300-CN again
+                    ' keeps External Relay. Without it, the External Relay, ILS and SpectraLux
+                    ' nodes sit one index lower, which is why the CB indexes below are lowered by one.
                     Dim ParentNode As TreeNode
                     ParentNode = BtnCfgView.Nodes.Item(5)
-                    BtnCfgView.Nodes.Remove(ParentNode)
+                    If ParentNode.Text = "Relay" Then
+                        BtnCfgView.Nodes.Remove(ParentNode)
+                    End If
 
                     CBExternal_Relay = 5
                     CBILS_System = 6

@@ -85,6 +85,19 @@ Partial Public Class Main
             testBtnSwitch(i) = 1
         Next
     End Sub
+    ''' <summary>
+    ''' Writes the shown button's tree into its record and totals the checksum. While the title is
+    ''' "Button Configuration", the one that Cancel Changes, End Testing, Open and the download set,
+    ''' the tree holds no button and the records stay as they are.
+    ''' </summary>
+    Public Sub CommitButtonTree()
+        If gbButtonConfig.Text <> "Button Configuration" Then
+            If saveFlag = True Then ClearFunctData()
+            SearchSet = False
+            SearchTree()
+            TotalCalcCkSum()
+        End If
+    End Sub
     '===================================================
     'The following are for the "View" Menu Pulldown Functs
     Public Sub TestControlHeadConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestControlHeadConfigurationToolStripMenuItem.Click, TestConfigToolStripMenuItem.Click
@@ -98,6 +111,7 @@ Partial Public Class Main
         msgByte = 0
         ' Every test switch is set to 1 before the connection request is sent.
         SetBtnTest()
+        CommitButtonTree()
         TCPFunction("Send_TCP")
         tabCtrlPanel.Enabled = True
         btnEsc.Visible = False
@@ -109,14 +123,7 @@ Partial Public Class Main
     End Sub
     Private Sub UpdateControlToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateControlToolStripMenuItem.Click, ToolStripMenuItem11.Click
         FunctPosition = 0
-        ' When the title is not the one set by the download handler, the tree is searched and the
-        ' checksum totalled before Send_TCP.
-        If gbButtonConfig.Text <> "Button Configuration" Then
-            If saveFlag = True Then ClearFunctData()
-            SearchSet = False
-            SearchTree()
-            TotalCalcCkSum()
-        End If
+        CommitButtonTree()
         ' The download handler sets this title, so after a download openFlag is set instead of
         ' recalculating.
         If gbButtonConfig.Text = "Button Configuration" Then

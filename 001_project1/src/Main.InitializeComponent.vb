@@ -1764,8 +1764,8 @@ Partial Public Class Main
         'TabPage3
         '
         Me.TabPage3.Controls.Add(Me.gbSirenSSP3000)
-        Me.TabPage3.Controls.Add(Me.gbSiren)
         Me.TabPage3.Controls.Add(Me.gbSweepControl)
+        Me.TabPage3.Controls.Add(Me.gbSiren)
         Me.TabPage3.Controls.Add(Me.gbSirenControl)
         Me.TabPage3.Controls.Add(Me.gbSirenInputControl)
         Me.TabPage3.Controls.Add(Me.cbHRpowerup)
