@@ -639,7 +639,6 @@ Partial Public Class Main
         If SaveFileDialog1.FileName = "" Then Exit Sub
         fileName = SaveFileDialog1.FileName
 
-
         displayName = Path.GetFileName(fileName)
 
         ' Names of 60 characters or more are refused. The recursive call reopens the dialog for
