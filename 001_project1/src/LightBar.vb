@@ -209,8 +209,9 @@ Public Class LightBar
         Return uiPID
     End Function
 
-    'Gets the unique data value
+    'Gets the unique data value; 0 while ProcessINFO has set none
     Public Function GetuiData() As UInt16
+        If uiDATA = -1 Then Return 0
         Return CType(uiDATA, UInt16)
     End Function
 

@@ -23,6 +23,7 @@ Public Class MessageBoard
     Public Sub ProcessPID(ByVal ID As System.UInt32, Optional ByVal ACK As Byte = Nothing)
 
         mbMID = ID
+        intStatus = ACK
         Dim mid As Byte = CType(ID >> 24 And 255, Byte)
         Dim pid As Byte = CType(ID >> 16 And 255, Byte)
         ' Widened to UInt16 so the +256 and +512 offsets below fit. The largest result is 255+512
@@ -30,8 +31,7 @@ Public Class MessageBoard
         Dim data As UInt16 = CType(ID >> 8 And 255, UInt16)
 
         Try
-            ' A PID not listed here keeps MBData from the previous call. ACK is never read, so
-            ' GetStatus always returns 0.
+            ' A PID not listed here keeps MBData from the previous call.
             Select Case pid
                 Case &H21
                     MBData = "PATTERN: "

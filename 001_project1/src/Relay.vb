@@ -208,9 +208,10 @@ Public Class Relay
 
             End Select
 
-            ' A zero data byte returns before dataHigh and dataLow are assigned, so GetSDATA still
-            ' shows the text from an earlier decode.
+            ' A zero data byte is a steady output that is off.
             If dataByte = 0 Then
+                dataHigh = "Steady On"
+                dataLow = "OFF"
                 Exit Sub
             End If
 
@@ -302,7 +303,7 @@ Public Class Relay
                         If dataHigh = "Steady On" Then
                             dataLow = ""
                         ElseIf dataHigh.Contains("FPM") Then
-                            dataLow = String.Format("{0}, {1}", dataHigh, bit2)
+                            dataLow = bit2
                         End If
                     Else
                     End If

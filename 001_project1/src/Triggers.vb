@@ -16,11 +16,11 @@ Public Class Triggers
         ' &HFFFF.
         tFID = tFID << 8
         tFID = tFID + DATA
+        TriggerData = ""
 
         Try
             ' Only function codes &HA0 to &HAF with state 0 or 1 set TriggerData. Any other pair
-            ' leaves the text from the previous call, or the initial empty text before the first
-            ' match.
+            ' leaves it empty.
             Select Case FID
                 Case &HA0
                     Select Case DATA
@@ -121,7 +121,7 @@ Public Class Triggers
     End Function
 
     Function GetData() As String
-        ' This may be text left from an earlier call when the latest message was not matched.
+        ' Empty when the latest message was not matched.
         Return TriggerData
     End Function
 
