@@ -247,4 +247,16 @@ Public Class DataTreeTests
         Assert.Equal({"7/Front SIFZ", "7/Front SIFZ/Cruise Light 2", "7/Front SIFZ/ILS Front Dimming",
                       "7/Rear Lower ILS", "7/Rear Lower ILS/ILS RearL Dimming", "7/Rear Lower ILS/ILS RearL Light Cutoff"}, Texts())
     End Sub
+
+    ' Unticking the rear CN SignalMaster clears the rear options only; the front's stay ticked.
+    <Fact>
+    Public Sub UntickingTheRearSignalMasterKeepsTheFrontsOptions()
+        Click(F.btnRelay1)
+        Click(F.cbspecFSM)
+        Click(F.cbSpecFSMFlashTD)
+        Click(F.cbspecRSM)
+        Click(F.cbspecRSM)
+        Assert.True(F.cbSpecFSMFlashTD.Checked)
+        Assert.Equal({"8/CN SignalMaster Front", "8/CN SignalMaster Front/CN SignalMaster Flashing Takedown"}, Texts())
+    End Sub
 End Class

@@ -88,7 +88,8 @@ Public Class MainTests
     End Sub
 
     ' A lightbar box adds its leaf when ticked (its handler reads the box after the click); a siren
-    ' box sets itself and greys the other tones. Unticking removes the leaf and undoes both.
+    ' box sets itself and greys the other tones. Unticking removes the leaf and undoes both. A tone
+    ' used elsewhere (its exclusive flag) greys its boxes, and they come back when the flag clears.
     <Fact>
     Public Sub TickingAFunctionAddsItToTheTreeAndUntickingRemovesIt()
         WithMain(
@@ -111,6 +112,13 @@ Public Class MainTests
                 Assert.False(m.cbWail.Checked)
                 Assert.True(m.cbYelp.Enabled)
                 Assert.Equal(0, m.funcPosition)
+
+                m.exclusiveUHiLow = True
+                m.SirenState()
+                Assert.False(m.cbHiLow.Enabled Or m.cbUnitrolHiLo.Enabled)
+                m.exclusiveUHiLow = False
+                m.SirenState()
+                Assert.True(m.cbHiLow.Enabled And m.cbUnitrolHiLo.Enabled)
             End Sub)
     End Sub
 

@@ -38,13 +38,19 @@ Partial Public Class Main
             cbPriority.Enabled = True
 
         End If
-        ' The hi-low blocks only ever set Enabled to False, so their order does not matter. Plain
-        ' hi-low is disabled by any of the three flags, while each Unitrol hi-low box follows only
-        ' its own flag and exclusiveHiLow.
+        ' exclusiveHiLow = False enables the three hi-low boxes before the two Unitrol flags disable
+        ' theirs again, so plain hi-low is disabled by any of the three flags, while each Unitrol
+        ' hi-low box follows only its own flag and exclusiveHiLow.
         If exclusiveHiLow = True Then
             cbHiLow.Enabled = False
             cbUnitrolHiLo.Enabled = False
             cbUnitrolUltraHiLo.Enabled = False
+
+        End If
+        If exclusiveHiLow = False Then
+            cbHiLow.Enabled = True
+            cbUnitrolHiLo.Enabled = True
+            cbUnitrolUltraHiLo.Enabled = True
 
         End If
         If exclusiveUHiLow = True Then

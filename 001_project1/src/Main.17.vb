@@ -79,6 +79,7 @@ Partial Public Class Main
                 cbUnitrolHiLo.Enabled = False
                 cbUnitrolUltraHiLo.Enabled = False
                 cbUnitrolHetro.Enabled = False
+                cbUnitrolAirHorn.Enabled = False
 
                 cbWail.Enabled = False
                 cbYelp.Enabled = False
@@ -120,7 +121,6 @@ Partial Public Class Main
                 ' combos to the first entry.
                 cbSpecRSMDimming.Checked = False
                 cbSpecRSMWorkLight.Checked = False
-                cbSpecFSMFlashTD.Checked = False
                 cbSpecRSMRLCutoff.Checked = False
                 cbSpecRSMCruiseLight.Checked = False
                 cmbSpecRSMPattern.SelectedIndex = 0
@@ -146,11 +146,14 @@ Partial Public Class Main
                 cmbSIFZTD.Visible = False
                 cmbSIFZSteadyBurn.Visible = False
             Case "Cycle"
+                cbFutura.Enabled = False
+                cbManualCoastDown.Enabled = False
                 cbUnitrolWail.Enabled = False
                 cbUnitrolYelp.Enabled = False
                 cbUnitrolHiLo.Enabled = False
                 cbUnitrolUltraHiLo.Enabled = False
                 cbUnitrolHetro.Enabled = False
+                cbUnitrolAirHorn.Enabled = False
                 cbWail.Enabled = False
                 cbYelp.Enabled = False
                 cbPriority.Enabled = False
@@ -377,6 +380,7 @@ Partial Public Class Main
                 cbManualSweep.Enabled = True
                 cbPriority.Enabled = False
                 cbPriorityCoastDown.Enabled = False
+                cbRadio.Enabled = False
                 cbSirenDependent.Enabled = False
                 cbStandBy.Enabled = False
                 cbUnitrolAirHorn.Enabled = False
@@ -445,6 +449,7 @@ Partial Public Class Main
                 cbUnitrolHiLo.Enabled = False
                 cbUnitrolUltraHiLo.Enabled = False
                 cbUnitrolHetro.Enabled = False
+                cbUnitrolAirHorn.Enabled = False
                 cbWail.Enabled = False
                 cbYelp.Enabled = False
                 cbPriority.Enabled = False
@@ -744,7 +749,7 @@ Partial Public Class Main
                 cbWail.Enabled = False
                 cbWailCoastDown.Enabled = False
                 cbYelp.Enabled = False
-                cbYelpCoastDown.Enabled = True
+                cbYelpCoastDown.Enabled = False
             Case "Unitrol Wail"
                 cbAirHorn.Enabled = False
                 cbAutoSweep.Enabled = False
