@@ -110,6 +110,23 @@ Public Class ControlHeadTests
         Assert.Equal({CByte(115), CByte(112), CByte(&H20)}, {allData(5).strData(0).functMID, allData(5).strData(0).functPID, allData(5).strData(0).functData})
     End Sub
 
+    ' End Testing from the signal master's view, which hides the button controls, shows them again for the
+    ' input button picked next.
+    <Fact>
+    Public Sub EndTestingShowsTheButtonControlsAgain()
+        StartHead("Control Head Rev 2.0.0.0 01")
+        Dim form As Main = project1.My.MyProject.Forms.Main
+        Using New Dialogs()
+            form.Show()
+            ClickOn(form.btnSignalMaster)
+            form.TestControlHeadConfigurationToolStripMenuItem.PerformClick()
+            form.btnEndTesting.PerformClick()
+            ClickOn(form.btnInput1)
+            Assert.True(form.gbButtonControl.Visible)
+            form.Close()
+        End Using
+    End Sub
+
     ' A head of the second generation; the loaded configuration is already of its model, so no defaults
     ' are loaded.
     <Theory>

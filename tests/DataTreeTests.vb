@@ -165,6 +165,9 @@ Public Class DataTreeTests
         Click(F.btnRelay14)
         ClickItem(F.cbSSP2000LBHLRelay, 0)
         Click(F.rbSSP2000SteadyOn)
+        ' The buttons stay locked while the relay lacks its active level.
+        Click(F.rbSSP2KOpenOff)
+        Assert.False(F.plMain.Enabled)
         Click(F.rbSSP2000ActiveLo)
         Click(F.rbSSP2KOpenOff)
         ClickItem(F.cbSSP2000LBHRelay, 3)
@@ -179,12 +182,14 @@ Public Class DataTreeTests
         Assert.True(F.cbSSP2000LBHLRelay.GetItemChecked(0) And F.cbSSP2000LBHRelay.GetItemChecked(3) And F.rbSSP2000_200FPM.Checked And F.rbSSP2000PhaseB.Checked)
     End Sub
 
-    ' The warning button's steps sit at the step positions 0, 4, 8 and 12, their off records next to them.
+    ' The warning button's steps sit at the step positions 0, 4, 8 and 12, their off records next to them;
+    ' a step changed leaves the other steps.
     <Fact>
     Public Sub TheWarningStepsComeBackInTheirOwnLists()
         Click(F.btnWarn)
-        F.cbSigStep1.SelectedIndex = 4
+        F.cbSigStep1.SelectedIndex = 2
         F.cbSigStep4.SelectedIndex = 9
+        F.cbSigStep1.SelectedIndex = 4
         Click(F.btnRelay1)
         Assert.Equal({116, 80, 7}, Record(18, 0))
         Assert.Equal({116, 80, 0}, Record(18, 1))
@@ -246,5 +251,46 @@ Public Class DataTreeTests
         Click(F.cbILSFDimming)
         Assert.Equal({"7/Front SIFZ", "7/Front SIFZ/Cruise Light 2", "7/Front SIFZ/ILS Front Dimming",
                       "7/Rear Lower ILS", "7/Rear Lower ILS/ILS RearL Dimming", "7/Rear Lower ILS/ILS RearL Light Cutoff"}, Texts())
+    End Sub
+
+    ' A relay answered No to "edit?" loses its node but keeps its tick; answered Yes next, with another relay
+    ' set, it is assigned again.
+    <Fact>
+    Public Sub ARelayRemovedThenEditedIsAssignedAgain()
+        Click(F.btnRelay1)
+        For Each item As Integer In {2, 4}
+            ClickItem(F.cbLBHLRelay, item)
+            Click(F.rbSteadyOn)
+            Click(F.rbActiveHi)
+            Click(F.rbOpenOff)
+        Next
+        Click(F.btnRelay2)
+        Click(F.btnRelay1)
+        d.Dispose()
+        Using New Dialogs(DialogResult.No)
+            ClickItem(F.cbLBHLRelay, 2)
+        End Using
+        Using New Dialogs(DialogResult.Yes)
+            ClickItem(F.cbLBHLRelay, 2)
+        End Using
+        Assert.Equal({"5/Relay 5 Active H/L", "5/Relay 5 Active H/L/Steady On", "5/Relay 5 Active H/L/Active High",
+                      "5/Relay 5 Active H/L/Open Off", "5/Relay 3 Active H/L"}, Texts())
+        Assert.Equal(2, F.RelayPos)
+    End Sub
+
+    ' Each signal master source ticked after a warn step gets the step, the sixth one too.
+    <Fact>
+    Public Sub EverySignalMasterSourceGetsTheWarnStep()
+        Click(F.btnRelay1)
+        Click(F.cbRSMLightbar)
+        Click(F.cbRWarn3)
+        For Each box As CheckBox In {F.cbFSMLightbar, F.cbSpectraLUXSMF, F.cbSpectraLUXSMR, F.cbRSMILSUpper, F.cbRSMILSLower}
+            Click(box)
+        Next
+        Dim expected As New List(Of String)
+        For Each source As String In {"Rear Lightbar", "Front Lightbar", "Front CN SignalMaster", "Rear CN SignalMaster", "Rear Upper ILS", "Rear Lower ILS"}
+            expected.AddRange({"3/SM " & source, "3/SM " & source & "/Warn Step 3"})
+        Next
+        Assert.Equal(expected, Texts())
     End Sub
 End Class

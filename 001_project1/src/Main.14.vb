@@ -26,7 +26,7 @@ Partial Public Class Main
             treePos = CBSpectraLux
             ILSParent = "CN SignalMaster Rear" 'first boot reads all connectors as rear
             ' The entry goes under the "CN SignalMaster Rear" child of CBSpectraLux. If that child
-            ' is not among its first five children, the parent text is added instead.
+            ' is missing, the parent text is added instead.
             treeChildData = "CN SignalMaster Rear Cruise"
             FunctArrayIndex(treePos, ILSParent, treeChildData)
             If overLoadBTN = True Then
@@ -107,16 +107,16 @@ Partial Public Class Main
         Dim selectedCB As String
         Dim parentData As Integer
 
-        ' A true flag means an earlier selection from this box was added to the tree. Items 0 to
-        ' 14 are each removed from the tree before the new selection is added, so the box needs at
-        ' least 15 items.
+        ' A true flag means an earlier selection from this box, kept in its Tag, was added to the
+        ' tree. Of items 0 to 14 only that one is removed before the new selection is added, so the
+        ' other boxes' steps stay; the box needs at least 15 items.
         If Sig1Flag = True Then
             SearchSet = True
             Dim n As Integer
             For n = 0 To 14
                 findString = cbSigStep1.Items(n)
 
-                SearchTree()
+                If findString = cbSigStep1.Tag Then SearchTree()
             Next
             Sig1Flag = False
         End If
@@ -133,6 +133,7 @@ Partial Public Class Main
             If overLoadBTN = True Then
                 Exit Sub
             End If
+            cbSigStep1.Tag = selectedCB
             ' The flag is set only after a successful add, so an add refused for overload triggers
             ' no removal on the next change.
             Sig1Flag = True
@@ -149,7 +150,7 @@ Partial Public Class Main
             For n = 0 To 14
                 findString = cbSigStep3.Items(n)
 
-                SearchTree()
+                If findString = cbSigStep3.Tag Then SearchTree()
             Next
             Sig3Flag = False
         End If
@@ -163,6 +164,7 @@ Partial Public Class Main
             If overLoadBTN = True Then
                 Exit Sub
             End If
+            cbSigStep3.Tag = selectedCB
             Sig3Flag = True
         End If
     End Sub
@@ -176,7 +178,7 @@ Partial Public Class Main
             For n = 0 To 14
                 findString = cbSigStep4.Items(n)
 
-                SearchTree()
+                If findString = cbSigStep4.Tag Then SearchTree()
             Next
             Sig4Flag = False
         End If
@@ -190,6 +192,7 @@ Partial Public Class Main
             If overLoadBTN = True Then
                 Exit Sub
             End If
+            cbSigStep4.Tag = selectedCB
             Sig4Flag = True
         End If
     End Sub
@@ -202,7 +205,7 @@ Partial Public Class Main
             For n = 0 To 14
                 findString = cbSigStep2.Items(n)
 
-                SearchTree()
+                If findString = cbSigStep2.Tag Then SearchTree()
             Next
             Sig2Flag = False
         End If
@@ -216,6 +219,7 @@ Partial Public Class Main
             If overLoadBTN = True Then
                 Exit Sub
             End If
+            cbSigStep2.Tag = selectedCB
             Sig2Flag = True
         End If
     End Sub
@@ -454,12 +458,12 @@ Partial Public Class Main
         If childData2 <> "" Then
             dhd = New System.Windows.Forms.TreeNode(childData2)
             overLoadBTN = False
-            ' dhd is a new node with no children, so temp is always 0 and only children 0 to 4 of
-            ' the parent are compared.
+            ' dhd is a new node with no children, so temp is always 0 and every child of the parent
+            ' is compared.
             Dim temp As Object = dhd.Nodes.Count
             'search 
             Dim i As Integer
-            For i = 0 To temp + 4
+            For i = 0 To temp + BtnCfgView.Nodes(parentData).Nodes.Count - 1
                 Try
                     node = BtnCfgView.Nodes(parentData).Nodes(i)
                 Catch ex As Exception

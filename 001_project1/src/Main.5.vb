@@ -934,12 +934,14 @@ Partial Public Class Main
         Dim Warn = False
 
         ' Leaves test mode. Esc comes back, and the tabs and button controls are enabled again
-        ' before the tree is cleared. As after Cancel Changes, the next pick or save keeps the
-        ' records of the button that was shown.
+        ' and the button controls shown, as Cancel Changes shows them, before the tree is cleared.
+        ' As after Cancel Changes, the next pick or save keeps the records of the button that was
+        ' shown.
         btnEndTesting.Visible = False
         btnEsc.Visible = True
         TabLightBar.Enabled = True
         gbButtonControl.Enabled = True
+        gbButtonControl.Visible = True
         Call ClearTree()
         escFlag = True
         gbButtonConfig.Text = "Button Configuration"

@@ -112,7 +112,8 @@ Partial Public Class Main
                     ' With no child nodes the handler stops here, after RelayClear has already
                     ' run.
                     If TN.Nodes.Count < 1 Then Exit For
-                    For x As Integer = 0 To EC
+                    ' With no match the loop ends and the test below assigns the relay again.
+                    For x As Integer = 0 To EC - 1
                         If EC = 0 Then GoTo DoneSearch
                         If BtnCfgView.Nodes(CBRelay).Nodes(x) Is Nothing Then
                         ElseIf BtnCfgView.Nodes(CBRelay).Nodes(x).Text = cbLBHRelay.SelectedItem Then
@@ -194,7 +195,7 @@ DoneSearch:
                     Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
                     Dim EC As Object = TN.Nodes.Count
                     If TN.Nodes.Count < 1 Then Exit For
-                    For x As Integer = 0 To EC
+                    For x As Integer = 0 To EC - 1
                         If EC = 0 Then GoTo DoneSearch
                         If BtnCfgView.Nodes(CBRelay).Nodes(x) Is Nothing Then
                         ElseIf BtnCfgView.Nodes(CBRelay).Nodes(x).Text = cbLBHLRelay.SelectedItem Then
@@ -270,7 +271,7 @@ DoneSearch:
                     Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
                     Dim EC As Object = TN.Nodes.Count
                     If TN.Nodes.Count < 1 Then Exit For
-                    For x As Integer = 0 To EC
+                    For x As Integer = 0 To EC - 1
                         If EC = 0 Then GoTo DoneSearch
                         If BtnCfgView.Nodes(CBRelay).Nodes(x) Is Nothing Then
                         ElseIf BtnCfgView.Nodes(CBRelay).Nodes(x).Text = cbSSP2000LBHRelay.SelectedItem Then
@@ -345,7 +346,7 @@ DoneSearch:
                     Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
                     Dim EC As Object = TN.Nodes.Count
                     If TN.Nodes.Count < 1 Then Exit For
-                    For x As Integer = 0 To EC
+                    For x As Integer = 0 To EC - 1
                         If EC = 0 Then GoTo DoneSearch
                         If BtnCfgView.Nodes(CBRelay).Nodes(x) Is Nothing Then
                         ElseIf BtnCfgView.Nodes(CBRelay).Nodes(x).Text = cbSSP2000LBH2Relay.SelectedItem Then

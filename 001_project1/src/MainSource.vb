@@ -72,8 +72,12 @@ Partial Public Class Main
                     OffErrorProvider.SetError(gbOffState, "Input required")
                     ActiveErrorProvider.SetError(gbActiveHiLo, "Input required")
                 ElseIf offStateFlag = False Then
+                    plMain.Enabled = False
+                    plVRButton.Enabled = False
                     OffErrorProvider.SetError(gbOffState, "Input required")
                 ElseIf activeFlag = False Then
+                    plMain.Enabled = False
+                    plVRButton.Enabled = False
                     ActiveErrorProvider.SetError(gbActiveHiLo, "Input required")
                 End If
             ElseIf relayState = "Flashing" Then
@@ -138,8 +142,12 @@ Partial Public Class Main
                             OffErrorProvider.SetError(gbSSP2000OffState, "Input required")
                             ActiveErrorProvider.SetError(gbSSP2000ActiveHiLo, "Input required")
                         ElseIf offStateFlag = False Then
+                            plMain.Enabled = False
+                            plVRButton.Enabled = False
                             OffErrorProvider.SetError(gbSSP2000OffState, "Input required")
                         ElseIf activeFlag = False Then
+                            plMain.Enabled = False
+                            plVRButton.Enabled = False
                             ActiveErrorProvider.SetError(gbSSP2000ActiveHiLo, "Input required")
                         End If
                     ElseIf relayState = "Flashing" Then
