@@ -75,11 +75,13 @@ Public Class ControlHeadTests
             Assert.Equal({"Download Control Head Configuration Complete"}, d.Texts)
         End Using
 
-        ' Receive_TCP puts its own checksum in CHKSum (TotalUploadCkSum), so that byte is left out.
+        ' Receive_TCP puts its own checksum in CHKSum (TotalUploadCkSum), one that makes the record's
+        ' function checksums total 0 mod 256, so the byte sent is left out.
         For n As Integer = 1 To ArraySize
             Dim b As ButtonData = allData(n)
             Assert.Equal({Value(n, 0), Value(n, 1), Value(n, 2), Value(n, 3), Value(n, 5), Value(n, 6), Value(n, 7)},
                          {b.MIDhd, b.PIDBtnNum, b.CTRLBtn, b.TMRBtn, b.Reserve1, b.Reserve2, b.Reserve3})
+            Assert.Equal(0, (b.CHKSum + b.strData.Take(20).Sum(Function(f) f.functckSum)) Mod 256)
             For i As Integer = 0 To 19
                 Assert.Equal({Value(n, 8 + 4 * i), Value(n, 9 + 4 * i), Value(n, 10 + 4 * i), Value(n, 11 + 4 * i)},
                              {b.strData(i).functMID, b.strData(i).functPID, b.strData(i).functData, CByte(b.strData(i).functckSum)})
@@ -87,6 +89,14 @@ Public Class ControlHeadTests
         Next
         Assert.Equal("Patrol_SSP3000.ssc", form.displayName)
         Assert.StartsWith("Control Pad Was Last Programmed On: " & Environment.NewLine, form.TextBox2.Text)
+    End Sub
+
+    ' The download clears the whole table before it reads, every record's timer byte too.
+    <Fact>
+    Public Sub TheDownloadsClearingClearsEveryRecord()
+        allData(19).TMRBtn = 3
+        ClearAllData()
+        Assert.All(allData.Skip(1).Take(ArraySize), Sub(b) Assert.Equal(CByte(&HFF), b.TMRBtn))
     End Sub
 
     ' Test sends the table with the button being edited, and End Testing leaves that button's records

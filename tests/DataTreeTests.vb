@@ -82,6 +82,8 @@ Public Class DataTreeTests
         Assert.Equal({124, 114, 46}, Record(4, 13))
         Assert.Equal(16, CInt(allData(4).CTRLBtn))
         Assert.Equal(2, allData(4).TMRBtn And 7)
+        ' CHKSum makes the checksums of slots 0 to 19 total 0 mod 256.
+        Assert.Equal(0, (allData(4).CHKSum + allData(4).strData.Take(20).Sum(Function(f) f.functckSum)) Mod 256)
 
         Click(F.btnRelay1)
         Assert.Equal(before, Texts())

@@ -114,22 +114,46 @@ Public Class MainTests
             End Sub)
     End Sub
 
-    ' Exit, answered Yes to "save changes?", saves a configuration opened under its own name.
+    ' Exit and the close button, answered Yes to "save changes?", save a configuration opened under its
+    ' own name, and an unnamed one (an Open cancelled) under the name picked in Save's dialog.
     <Fact>
     Public Sub ExitSavesTheChangedConfigurationWhenAskedTo()
         Dim file As String = Path.Combine(Path.GetTempPath(), "exit-save.ssc")
-        IO.File.Delete(file)
-        Using d As New Dialogs(DialogResult.Yes)
+        For Each name As String In {file, ""}
+            For Each quit As Action(Of Main) In {Sub(m As Main) m.ExitToolStripMenuItem.PerformClick(), Sub(m As Main) ClickOn(m.cmdClose)}
+                IO.File.Delete(file)
+                Using d As New Dialogs(DialogResult.Yes, file)
+                    Dim m As Main = project1.My.MyProject.Forms.Main
+                    m.Show()
+                    m.fileName = name
+                    m.btnRelay1.PerformClick()
+                    ClickOn(m.cbTD)
+                    quit(m)
+                    Assert.Contains("Do you want to save changes to configuration?", d.Texts)
+                    Assert.False(m.Visible)
+                End Using
+                Assert.Contains("<BtnFuncMID>114</BtnFuncMID><BtnFuncPID>66</BtnFuncPID>", Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(file), "\s", ""))
+            Next
+        Next
+    End Sub
+
+    ' A Save or Save As that fails, here on a full disk, is shown as failed, and the configuration stays
+    ' changed.
+    <Fact>
+    Public Sub AFailedSaveIsShownAndTheConfigurationStaysChanged()
+        Using d As New Dialogs(DialogResult.OK, "/dev/full")
             Dim m As Main = project1.My.MyProject.Forms.Main
             m.Show()
-            m.fileName = file
             m.btnRelay1.PerformClick()
-            ClickOn(m.cbTD)
-            m.ExitToolStripMenuItem.PerformClick()
-            Assert.Contains("Do you want to save changes to configuration?", d.Texts)
-            Assert.False(m.Visible)
+            m.fileName = "/dev/full"
+            For Each save As ToolStripMenuItem In {m.SaveToolStripMenuItem, m.SaveAsToolStripMenuItem}
+                d.Texts.Clear()
+                save.PerformClick()
+                Assert.StartsWith("File Not Saved: ", Assert.Single(d.Texts))
+                Assert.True(m.configChange)
+            Next
+            m.Close()
         End Using
-        Assert.Contains("<BtnFuncMID>114</BtnFuncMID><BtnFuncPID>66</BtnFuncPID>", Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(file), "\s", ""))
     End Sub
 
     ' On a first start, which creates Data.txt, the lightbar models act as one group: a model ticked

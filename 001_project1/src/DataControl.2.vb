@@ -370,13 +370,13 @@ Partial Module DataControl
         allData(endArrayPosition).strData(positionOffCK).functckSum = ((test Xor 255) + 1) And 255
     End Sub
     ''' <summary>
-    ''' Only positions 1 to 20 are summed; position 0 is left out. CHKSum makes those twenty
+    ''' Positions 0 to 19, the ones saved and sent, are summed. CHKSum makes those twenty
     ''' checksums plus CHKSum total 0 mod 256, so a sum of 300 gives 212.
     ''' </summary>
     Public Sub TotalCalcCkSum()
         Dim temp As Integer = 0
         Dim pos As Integer
-        For pos = 1 To 20
+        For pos = 0 To 19
             temp += allData(ArrayPosition).strData(pos).functckSum
         Next
         allData(ArrayPosition).CHKSum = ((temp Xor 255) + 1) And 255

@@ -11,8 +11,7 @@ Partial Module DataControl
             allData(j).PIDBtnNum = ArrayPosition
             allData(j).CTRLBtn = &HFF
 
-            ' Record 19 keeps its existing TMRBtn value.
-            If j <> 19 Then allData(j).TMRBtn = &HFF
+            allData(j).TMRBtn = &HFF
 
             allData(j).CHKSum = &HFF
             allData(j).Reserve1 = &HFF

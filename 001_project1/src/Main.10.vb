@@ -375,7 +375,7 @@ Partial Public Class Main
                     End If
                 End If
                 If fileName = Application.StartupPath & "\Default.ssc" Or fileName = "" Then
-                    SaveFileDialog1.ShowDialog()
+                    SaveToolStripMenuItem_Click(sender, e)
                 End If
             End If
         End If
@@ -581,7 +581,7 @@ Partial Public Class Main
                     End If
                 End If
                 If fileName = Application.StartupPath & "\Default.ssc" Or fileName = "" Then
-                    SaveFileDialog1.ShowDialog()
+                    SaveToolStripMenuItem_Click(sender, e)
                 End If
 
             End If

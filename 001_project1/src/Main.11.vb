@@ -607,7 +607,7 @@ Partial Public Class Main
             btnFSLogo.TextDescrCB.Text = displayName
             CommitButtonTree()
             FunctPosition = 0
-            XMLControl.XMLWrite()
+            If Not XMLControl.XMLWrite() Then Exit Sub
 
             ' The status text stays until timerPop has dropped from 25 to 4 or below while
             ' messages are pumped. Timer2 is enabled for the length of the wait.
@@ -642,10 +642,11 @@ Partial Public Class Main
         displayName = Path.GetFileName(fileName)
 
         ' Names of 60 characters or more are refused. The recursive call reopens the dialog for
-        ' another name.
+        ' another name and saves under it.
         If displayName.Length > 60 Then
             MsgBox("File Name Length Must Be Under 60 Characters, Please Rename File", , "File Name Length")
             SaveAsToolStripMenuItem_Click(sender, e)
+            Exit Sub
         End If
 
         If SaveFileDialog1.FileName = "" Then Exit Sub
@@ -655,7 +656,7 @@ Partial Public Class Main
 
         CommitButtonTree()
         FunctPosition = 0
-        XMLControl.XMLWrite()
+        If Not XMLControl.XMLWrite() Then Exit Sub
 
         timerPop = 25
         Timer2.Enabled = True
@@ -720,7 +721,7 @@ Partial Public Class Main
                 ' This path sets FunctPosition to 1 before writing, while the Save paths set it to
                 ' 0.
                 FunctPosition = 1
-                XMLControl.XMLWrite()
+                If Not XMLControl.XMLWrite() Then Exit Sub
 
                 timerPop = 25
                 Timer2.Enabled = True
@@ -755,6 +756,7 @@ Partial Public Class Main
         Else
             ' Process.Start opens the manual with the application tied to .pdf. The manual is
             ' expected in the startup folder.
+            objreg.Close()
             Call Process.Start(Application.StartupPath + "\2562620A.pdf")
         End If
         objMainKey.Close()

@@ -1059,16 +1059,17 @@ Module TCPControl
     End Sub
 
     ''' <summary>
-    ''' Recomputes every record's CHKSum from the checksums of function slots 1 through 20.
+    ''' Recomputes every record's CHKSum from the checksums of function slots 0 through 19, as
+    ''' TotalCalcCkSum does for one record.
     ''' </summary>
     Sub TotalUploadCkSum()
         Dim totalCkSum As Integer = 0
         For ArrayPosition = 1 To ArraySize
-            For functNum As Integer = 1 To 20
+            totalCkSum = 0
+            For functNum As Integer = 0 To 19
                 totalCkSum = totalCkSum + allData(ArrayPosition).strData(functNum).functckSum
             Next
-            ' totalCkSum is not reset between records, so each record's CHKSum is the two's
-            ' complement of all function checksums up to and including that record. And 255 keeps
+            ' Each record's CHKSum is the two's complement of its own function checksums. And 255 keeps
             ' the result in byte range. For example, a total of 300 gives 300 Xor 255 = 467, plus
             ' 1 = 468, And 255 = 212, which is -300 mod 256.
             allData(ArrayPosition).CHKSum = ((totalCkSum Xor 255) + 1) And 255

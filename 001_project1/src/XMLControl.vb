@@ -16,15 +16,16 @@ Module XMLControl
     '*********************************
 
 
-    Public Sub XMLWrite()
+    Public Function XMLWrite() As Boolean
 
         ' A Nothing encoding makes XmlTextWriter write UTF-8 without an encoding attribute. The
-        ' writer is created outside the Try, so a path that cannot be opened throws to the caller.
-        Dim xmlwriter As New Xml.XmlTextWriter(Main.fileName, Nothing)
+        ' writer is created inside the Try, so a path that cannot be opened fails as a write does.
+        Dim xmlwriter As Xml.XmlTextWriter = Nothing
 
         Dim m As Integer = 1
         Dim x As Integer
         Try
+            xmlwriter = New Xml.XmlTextWriter(Main.fileName, Nothing)
             With xmlwriter
                 .Formatting = Xml.Formatting.Indented
                 .Indentation = 3
@@ -101,11 +102,19 @@ Module XMLControl
                 .Close()
             End With
         Catch ex As Exception
-            ' Errors are only traced; the caller gets no sign that the save failed.
+            ' The failure is shown and False returned, so the caller does not report a save. Closing
+            ' the writer releases the file and raises the same write error again, which is dropped.
             Trace.TraceError(ex.ToString)
+            MsgBox("File Not Saved: " + ex.Message, , "File Error")
+            Try
+                If xmlwriter IsNot Nothing Then xmlwriter.Close()
+            Catch
+            End Try
+            Return False
         End Try
+        Return True
 
-    End Sub
+    End Function
 
     '*************************
     'READ XML FILE
@@ -217,6 +226,7 @@ Module XMLControl
             Try
                 XMLReadNew()
             Catch ex As Exception
+                Trace.TraceError(ex.ToString)
             End Try
         Else
 
