@@ -247,4 +247,45 @@ Public Class DataTreeTests
         Assert.Equal({"7/Front SIFZ", "7/Front SIFZ/Cruise Light 2", "7/Front SIFZ/ILS Front Dimming",
                       "7/Rear Lower ILS", "7/Rear Lower ILS/ILS RearL Dimming", "7/Rear Lower ILS/ILS RearL Light Cutoff"}, Texts())
     End Sub
+    ' Park Detect shows the pattern combos after a slide switch and the intersection combos after a
+    ' relay; each combo replaces only its own entry, also after the button is picked again.
+    <Fact>
+    Public Sub APatternAndAnIntersectionEachReplaceTheirOwnEntry()
+        Click(F.btnSlideSW1)
+        Click(F.btnParkDetect)
+        Click(F.cbFILS)
+        Click(F.cbRLowerILS)
+        Click(F.cbspecFSM)
+        F.cmbILSFPattern.SelectedIndex = 3
+        F.cmbILSRLPattern.SelectedIndex = 3
+        F.cmbSpecFSMPattern.SelectedIndex = 3
+        For Each index As Integer In {5, 6}
+            Click(F.btnRelay1)
+            Click(F.btnParkDetect)
+            F.cmbILSFIntersection.SelectedIndex = index
+            F.cmbILSRLIntersection.SelectedIndex = index
+            F.cmbSpecFSMIntersection.SelectedIndex = index
+        Next
+        Assert.Equal({"7/Front ILS", "7/Front ILS/ILS Front Pattern 3", "7/Front ILS/ILS Front Intersection 6",
+                      "7/Rear Lower ILS", "7/Rear Lower ILS/ILS Rear Lower Pattern 3", "7/Rear Lower ILS/ILS Rear Lower Intersection 6",
+                      "8/CN SignalMaster Front", "8/CN SignalMaster Front/CN SM Front Pattern 3", "8/CN SignalMaster Front/CN SM Front Intersection 6"}, Texts())
+    End Sub
+
+    ' Choosing no cruise light after another option unticks the box; ticking it again keeps it ticked.
+    <Fact>
+    Public Sub NoCruiseLightUnticksTheCruiseBox()
+        Click(F.btnRelay2)
+        Click(F.cbSIFZ)
+        Click(F.cbILSFCruise)
+        F.cmbSIFZCruiseLight.SelectedIndex = 2
+        Click(F.cbILSFDimming)
+        F.cmbSIFZCruiseLight.SelectedIndex = 0
+        Assert.False(F.cbILSFCruise.Checked)
+        Assert.Equal({"7/Front SIFZ", "7/Front SIFZ/ILS Front Dimming"}, Texts())
+
+        F.cmbSIFZCruiseLight.SelectedIndex = 1
+        Click(F.cbILSFCruise)
+        Click(F.cbILSFCruise)
+        Assert.True(F.cbILSFCruise.Checked)
+    End Sub
 End Class

@@ -90,32 +90,32 @@ Partial Public Class Main
 
     Private Sub cmbILSFIntersection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbILSFIntersection.SelectedIndexChanged
 
-        ' This follows the same scheme as cmbILSFPattern. ilsFFlag, ilsfPosition and
-        ' ilsfPrePosition are shared by both combo boxes.
-        ilsfPrePosition = ilsfPosition
+        ' This follows the same scheme as cmbILSFPattern, with its own ilsFInterFlag and
+        ' ilsfInterPosition, so each combo box removes only its own entry.
+        ilsfPrePosition = ilsfInterPosition
 
-        If ilsFFlag = -1 Then
+        If ilsFInterFlag = -1 Then
             SearchSet = True 'searchspecial function
             findString = "ILS Front Intersection " & ilsfPrePosition
             SearchTree()
-            ilsFFlag = 0
+            ilsFInterFlag = 0
         End If
 
         If cmbILSFIntersection.SelectedIndex = 0 Then
 
         Else
-            If ilsFFlag = 0 Then
+            If ilsFInterFlag = 0 Then
 
                 Dim treePos As Integer = CBILS_System
-                ilsfPosition = cmbILSFIntersection.SelectedIndex
-                Dim childdatatext As String = "ILS Front Intersection " & ilsfPosition
+                ilsfInterPosition = cmbILSFIntersection.SelectedIndex
+                Dim childdatatext As String = "ILS Front Intersection " & ilsfInterPosition
                 ILSParent = ILSType
 
                 FunctArrayIndex(treePos, ILSParent, childdatatext)
 
                 If overLoadBTN = True Then Exit Sub
 
-                ilsFFlag = -1
+                ilsFInterFlag = -1
 
             End If
 
@@ -333,13 +333,13 @@ Partial Public Class Main
                 cmbSIFZScene.Visible = False
                 CheckBoxEnable("SIFZ drop down")
             Else
+                ' Presetting index 0 raises SelectedIndexChanged when the index actually changes,
+                ' and that clears any Scene Light level entries; the box is not checked yet.
+                cmbSIFZScene.SelectedIndex = 0
                 cbScene.CheckState = CheckState.Checked
                 CheckBoxEnable("SceneLight")
                 cmbSIFZScene.Visible = True
                 cmbSIFZScene.Select()
-                ' Presetting index 0 raises SelectedIndexChanged when the index actually changes,
-                ' and that clears any Scene Light level entries.
-                cmbSIFZScene.SelectedIndex = 0
             End If
 
         Else
@@ -390,10 +390,9 @@ Partial Public Class Main
         Select Case cmbSIFZScene.SelectedIndex
 
             Case 0
-                ' treeChildData holds the last item added by any handler. So this matches only
-                ' when a Scene Light level was the most recent addition, and then the other
-                ' controls are restored and the box is unchecked.
-                If treeChildData = "Scene Light 1" Or treeChildData = "Scene Light 2" Or treeChildData = "Scene Light 3" Then
+                ' The box is checked once a level was chosen (cbScene presets index 0 before it
+                ' checks the box). Then the other controls are restored and the box is unchecked.
+                If cbScene.CheckState = CheckState.Checked Then
                     CheckBoxEnable("SIFZ drop down")
                     clearcbILSScene()
                     cbScene.CheckState = CheckState.Unchecked
@@ -462,11 +461,11 @@ Partial Public Class Main
                 cmbSIFZSceneL.Visible = False
                 CheckBoxEnable("SIFZ drop down") 'restore use of combobox
             Else
+                cmbSIFZSceneL.SelectedIndex = 0 'preset
                 cbILSSceneLeft.CheckState = CheckState.Checked
                 CheckBoxEnable("SceneLeft")  ' disable use of combobox
                 cmbSIFZSceneL.Visible = True 'turn on ILS combobox
                 cmbSIFZSceneL.Select()  ' highlight ILS combobox
-                cmbSIFZSceneL.SelectedIndex = 0 'preset
 
             End If
 
@@ -516,9 +515,8 @@ Partial Public Class Main
         Select Case cmbSIFZSceneL.SelectedIndex
 
             Case 0
-                ' This matches only when a Scene Left level was the last item added by any
-                ' handler.
-                If treeChildData = "Scene Left 1" Or treeChildData = "Scene Left 2" Or treeChildData = "Scene Left 3" Then
+                ' As for Scene Light: the box is checked once a level was chosen.
+                If cbILSSceneLeft.CheckState = CheckState.Checked Then
                     CheckBoxEnable("SIFZ drop down")
                     clearcbSIFZSceneL()
                     cbILSSceneLeft.CheckState = CheckState.Unchecked
@@ -584,11 +582,11 @@ Partial Public Class Main
                 cmbSIFZSceneRight.Visible = False
                 CheckBoxEnable("SIFZ drop down")
             Else
+                cmbSIFZSceneRight.SelectedIndex = 0 'preset
                 cbILSSceneRight.CheckState = CheckState.Checked
                 CheckBoxEnable("SceneRight")  ' disable use of combobox
                 cmbSIFZSceneRight.Visible = True 'turn on SIFZ Right combobox
                 cmbSIFZSceneRight.Select()  ' highlight SIFZ Right combobox
-                cmbSIFZSceneRight.SelectedIndex = 0 'preset
             End If
 
         Else
@@ -635,9 +633,8 @@ Partial Public Class Main
         Select Case cmbSIFZSceneRight.SelectedIndex
 
             Case 0
-                ' This matches only when a Scene Right level was the last item added by any
-                ' handler.
-                If treeChildData = "Scene Right 1" Or treeChildData = "Scene Right 2" Or treeChildData = "Scene Right 3" Then
+                ' As for Scene Light: the box is checked once a level was chosen.
+                If cbILSSceneRight.CheckState = CheckState.Checked Then
                     CheckBoxEnable("SIFZ drop down")
                     clearcbSIFZSceneR()
                     cbILSSceneRight.CheckState = CheckState.Unchecked
@@ -664,8 +661,11 @@ Partial Public Class Main
 
                 FunctArrayIndex(treePos, ILSParent, treeChildData)
                 cbILSSceneRight.CheckState = CheckState.Checked
-
-                CheckBoxEnable("SIFZ drop down")
+                If overLoadBTN = True Then
+                    Exit Select
+                Else
+                    CheckBoxEnable("SIFZ drop down")
+                End If
 
             Case 3
                 clearcbSIFZSceneR()
@@ -698,11 +698,11 @@ Partial Public Class Main
                 cmbSIFZTD.Visible = False
                 CheckBoxEnable("SIFZ drop down")
             Else
+                cmbSIFZTD.SelectedIndex = 0
                 cbILSTakeDown.CheckState = CheckState.Checked
                 CheckBoxEnable("TakeDown")
                 cmbSIFZTD.Visible = True
                 cmbSIFZTD.Select()
-                cmbSIFZTD.SelectedIndex = 0
             End If
 
         Else
@@ -750,8 +750,8 @@ Partial Public Class Main
         Select Case cmbSIFZTD.SelectedIndex
 
             Case 0
-                ' This matches only when a Takedown level was the last item added by any handler.
-                If treeChildData = "Takedown 1" Or treeChildData = "Takedown 2" Or treeChildData = "Takedown 3" Then
+                ' As for Scene Light: the box is checked once a level was chosen.
+                If cbILSTakeDown.CheckState = CheckState.Checked Then
                     CheckBoxEnable("SIFZ drop down")
                     clearcbSIFZTakeDown()
                     cbILSTakeDown.CheckState = CheckState.Unchecked
@@ -814,11 +814,11 @@ Partial Public Class Main
                 cmbSIFZSteadyBurn.Visible = False
                 CheckBoxEnable("SIFZ drop down") 'restore use of combobox
             Else
+                cmbSIFZSteadyBurn.SelectedIndex = 0 'preset
                 cbILSSteadyBurn.CheckState = CheckState.Checked
                 CheckBoxEnable("SteadyBurn")  ' disable use of combobox
                 cmbSIFZSteadyBurn.Visible = True 'turn on ILS combobox
                 cmbSIFZSteadyBurn.Select()  ' highlight ILS combobox
-                cmbSIFZSteadyBurn.SelectedIndex = 0 'preset
 
             End If
 
@@ -867,9 +867,8 @@ Partial Public Class Main
         Select Case cmbSIFZSteadyBurn.SelectedIndex
 
             Case 0
-                ' This matches only when a Steady Burn level was the last item added by any
-                ' handler.
-                If treeChildData = "SteadyBurn 1" Or treeChildData = "SteadyBurn 2" Then
+                ' As for Scene Light: the box is checked once a level was chosen.
+                If cbILSSteadyBurn.CheckState = CheckState.Checked Then
                     CheckBoxEnable("SIFZ drop down")
                     clearcbSIFZSteadyBurn()
                     cbILSSteadyBurn.CheckState = CheckState.Unchecked
@@ -922,11 +921,11 @@ Partial Public Class Main
                 CheckBoxEnable("SIFZ drop down")
 
             Else
+                cmbSIFZCruiseLight.SelectedIndex = 0 'preset
                 cbILSFCruise.CheckState = CheckState.Checked
                 CheckBoxEnable("Cruise Light")
                 cmbSIFZCruiseLight.Visible = True 'turn on ILS combobox
                 cmbSIFZCruiseLight.Select()  ' highlight ILS combobox
-                cmbSIFZCruiseLight.SelectedIndex = 0 'preset
 
             End If
 

@@ -53,6 +53,11 @@ Partial Public Class Main
   Public ilsRUFlag As Integer      'flag to set the Rear Upper ILS index
   Public specFFlag As Integer      'flag to set the spectraLux Front ILS index
   Public specRFlag As Integer      'flag to set the SpectraLux Rear ILS index
+  Public ilsFInterFlag, ilsfInterPosition As Integer    'flag and position of the Front ILS intersection
+  Public ilsRLInterFlag, ilsRLInterPosition As Integer  'flag and position of the Rear Lower ILS intersection
+  Public ilsRUInterFlag, ilsRUInterPosition As Integer  'flag and position of the Rear Upper ILS intersection
+  Public specFInterFlag, specFInterPosition As Integer  'flag and position of the SpectraLux Front intersection
+  Public specRInterFlag, specRInterPosition As Integer  'flag and position of the SpectraLux Rear intersection
   'Global use to set the index of the SLFU1 and SLRU1 functions attached to the IN3 
   Public position As Integer              'position for each of the functions
   Public ilsfPosition As Integer          'position for each of the front ILS functions

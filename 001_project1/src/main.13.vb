@@ -15,12 +15,12 @@ Partial Public Class Main
         Select Case cmbSIFZCruiseLight.SelectedIndex
 
             Case 0
-                ' treeChildData is a shared field that many handlers write. This test only sees
-                ' whether the last stored child was one of the four cruise lights.
-                If treeChildData = "Cruise Light 1" Or treeChildData = "Cruise Light 2" Or treeChildData = "Cruise Light 3" Or treeChildData = "Cruise Light 4" Then
+                ' cbILSFCruise presets index 0 before it checks the box, so a checked box means a
+                ' cruise light was chosen here.
+                If cbILSFCruise.CheckState = CheckState.Checked Then
                     CheckBoxEnable("SIFZ drop down")
-                    ' Case 0 clears in both branches. Only a stored cruise light also runs
-                    ' CheckBoxEnable and unchecks cbILSFCruise.
+                    ' Case 0 clears in both branches. Only after a chosen cruise light does it
+                    ' also run CheckBoxEnable and uncheck cbILSFCruise.
                     clearcbILSCruise()
                     cbILSFCruise.CheckState = CheckState.Unchecked
                 Else
@@ -105,11 +105,10 @@ Partial Public Class Main
         Dim patPos As Integer
 
 
-        ' The rear lower pattern and intersection combos share ilsRLFlag and ilsRLPosition, so
-        ' only one of their entries is tracked at a time. The search below builds its name from
-        ' this combo's prefix and the position last stored by either combo.
+        ' The rear lower pattern combo keeps ilsRLFlag and ilsRLPosition, the intersection combo
+        ' its own pair, so the search below finds the entry this combo added.
         ilsRLPrePosition = ilsRLPosition
-        ' ilsRLFlag is -1 after an entry from this pair was added without overLoadBTN, and 0
+        ' ilsRLFlag is -1 after an entry from this combo was added without overLoadBTN, and 0
         ' otherwise. Example: going from index 1 to index 3 searches for "ILS Rear Lower Pattern
         ' 1", then adds "ILS Rear Lower Pattern 3" and sets the flag back to -1.
         If ilsRLFlag = -1 Then
@@ -143,33 +142,33 @@ Partial Public Class Main
 
     ''' <summary>
     ''' This has the same steps as the rear lower pattern combo with the "Intersection" prefix, and
-    ''' it uses the same ilsRLFlag and ilsRLPosition.
+    ''' it uses its own ilsRLInterFlag and ilsRLInterPosition.
     ''' </summary>
     Private Sub cbILSRLIntersection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbILSRLIntersection.SelectedIndexChanged
         Dim patPosition As String
         Dim patPos As Integer
 
-        ilsRLPrePosition = ilsRLPosition
-        If ilsRLFlag = -1 Then
+        ilsRLPrePosition = ilsRLInterPosition
+        If ilsRLInterFlag = -1 Then
 
             SearchSet = True
             findString = "ILS Rear Lower Intersection " & ilsRLPrePosition
             SearchTree()
-            ilsRLFlag = 0
+            ilsRLInterFlag = 0
         End If
 
         If cmbILSRLIntersection.SelectedIndex = 0 Then
         Else
-            If ilsRLFlag = 0 Then
+            If ilsRLInterFlag = 0 Then
                 ILSParent = "Rear Lower ILS"
                 patPos = CBILS_System
-                ilsRLPosition = cmbILSRLIntersection.SelectedIndex
-                patPosition = "ILS Rear Lower Intersection " & ilsRLPosition
+                ilsRLInterPosition = cmbILSRLIntersection.SelectedIndex
+                patPosition = "ILS Rear Lower Intersection " & ilsRLInterPosition
                 FunctArrayIndex(patPos, ILSParent, patPosition)
                 If overLoadBTN Then
                     Exit Sub
                 End If
-                ilsRLFlag = -1
+                ilsRLInterFlag = -1
             End If
         End If
 
@@ -300,29 +299,29 @@ Partial Public Class Main
         Dim patPosition As String
         Dim patPos As Integer
 
-        ' The rear upper pattern and intersection combos share ilsRUFlag and ilsRUPosition in the
-        ' same way as the rear lower pair.
-        ilsRUPrePosition = ilsRUPosition
-        If ilsRUFlag = -1 Then
+        ' The rear upper intersection combo keeps its own ilsRUInterFlag and ilsRUInterPosition,
+        ' as the rear lower pair does.
+        ilsRUPrePosition = ilsRUInterPosition
+        If ilsRUInterFlag = -1 Then
 
             SearchSet = True
             findString = "ILS Rear Upper Intersection " & ilsRUPrePosition
             SearchTree()
-            ilsRUFlag = 0
+            ilsRUInterFlag = 0
         End If
 
         If cmbILSRUIntersection.SelectedIndex = 0 Then
         Else
-            If ilsRUFlag = 0 Then
+            If ilsRUInterFlag = 0 Then
                 ILSParent = "Rear Upper ILS"
                 patPos = CBILS_System
-                ilsRUPosition = cmbILSRUIntersection.SelectedIndex
-                patPosition = "ILS Rear Upper Intersection " & ilsRUPosition
+                ilsRUInterPosition = cmbILSRUIntersection.SelectedIndex
+                patPosition = "ILS Rear Upper Intersection " & ilsRUInterPosition
                 FunctArrayIndex(patPos, ILSParent, patPosition)
                 If overLoadBTN Then
                     Exit Sub
                 End If
-                ilsRUFlag = -1
+                ilsRUInterFlag = -1
             End If
         End If
     End Sub
@@ -475,7 +474,7 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' The front SignalMaster pattern and intersection combos share specFFlag and specFPosition.
+    ''' The front SignalMaster pattern combo keeps specFFlag and specFPosition.
     ''' The flag is -1 after a successful add and 0 otherwise.
     ''' </summary>
     Private Sub cbSpecFSMPattern_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSpecFSMPattern.SelectedIndexChanged
@@ -508,8 +507,8 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' The rear pair shares specRFlag and specRPosition. ILSParent must match the "CN SignalMaster
-    ''' Rear" node that cbspecRSM adds.
+    ''' The rear pattern combo keeps specRFlag and specRPosition. ILSParent must match the "CN
+    ''' SignalMaster Rear" node that cbspecRSM adds.
     ''' </summary>
     Private Sub cbSpecRSMPattern_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSpecRSMPattern.SelectedIndexChanged
         Dim patPosition As String
@@ -541,67 +540,67 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' This is the front intersection combo. It uses the same specFFlag and specFPosition as the
-    ''' front pattern combo, so a change here searches with the position either combo last stored.
+    ''' This is the front intersection combo. It keeps its own specFInterFlag and
+    ''' specFInterPosition, so a change here searches for the entry this combo added.
     ''' </summary>
     Private Sub specFSMIntersection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSpecFSMIntersection.SelectedIndexChanged
         Dim patPosition As String
         Dim patPos As Integer
 
-        specFPrePosition = specFPosition
-        If specFFlag = -1 Then
+        specFPrePosition = specFInterPosition
+        If specFInterFlag = -1 Then
 
             SearchSet = True
             findString = "CN SM Front Intersection " & specFPrePosition
             SearchTree()
-            specFFlag = 0
+            specFInterFlag = 0
         End If
 
         If cmbSpecFSMIntersection.SelectedIndex = 0 Then
         Else
-            If specFFlag = 0 Then
+            If specFInterFlag = 0 Then
                 ILSParent = "CN SignalMaster Front"
                 patPos = CBSpectraLux
-                specFPosition = cmbSpecFSMIntersection.SelectedIndex
-                patPosition = "CN SM Front Intersection " & specFPosition
+                specFInterPosition = cmbSpecFSMIntersection.SelectedIndex
+                patPosition = "CN SM Front Intersection " & specFInterPosition
                 FunctArrayIndex(patPos, ILSParent, patPosition)
                 If overLoadBTN Then
                     Exit Sub
                 End If
-                specFFlag = -1
+                specFInterFlag = -1
             End If
         End If
     End Sub
 
     ''' <summary>
-    ''' This is the rear intersection combo. It shares specRFlag and specRPosition with the rear
-    ''' pattern combo.
+    ''' This is the rear intersection combo. It keeps its own specRInterFlag and specRInterPosition,
+    ''' apart from the rear pattern combo's.
     ''' </summary>
     Private Sub cbSpecRSMIntersection_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbSpecRSMIntersection.SelectedIndexChanged
         Dim patPosition As String
         Dim patPos As Integer
 
-        specRPrePosition = specRPosition
-        If specRFlag = -1 Then
+        specRPrePosition = specRInterPosition
+        If specRInterFlag = -1 Then
 
             SearchSet = True
             findString = "CN SM Rear Intersection " & specRPrePosition
             SearchTree()
-            specRFlag = 0
+            specRInterFlag = 0
         End If
 
         If cmbSpecRSMIntersection.SelectedIndex = 0 Then
         Else
-            If specRFlag = 0 Then
+            If specRInterFlag = 0 Then
                 ILSParent = "CN SignalMaster Rear"
                 patPos = CBSpectraLux
-                specRPosition = cmbSpecRSMIntersection.SelectedIndex
-                patPosition = "CN SM Rear Intersection " & specRPosition
+                specRInterPosition = cmbSpecRSMIntersection.SelectedIndex
+                patPosition = "CN SM Rear Intersection " & specRInterPosition
                 FunctArrayIndex(patPos, ILSParent, patPosition)
                 If overLoadBTN Then
                     Exit Sub
                 End If
-                specRFlag = -1
+                specRInterFlag = -1
             End If
         End If
     End Sub
