@@ -108,16 +108,12 @@ Partial Public Class Main
         Dim parentData As Integer
 
         ' A true flag means an earlier selection from this box, kept in its Tag, was added to the
-        ' tree. Of items 0 to 14 only that one is removed before the new selection is added, so the
-        ' other boxes' steps stay; the box needs at least 15 items.
+        ' tree. Only that one is removed before the new selection is added, so the other boxes'
+        ' steps stay.
         If Sig1Flag = True Then
             SearchSet = True
-            Dim n As Integer
-            For n = 0 To 14
-                findString = cbSigStep1.Items(n)
-
-                If findString = cbSigStep1.Tag Then SearchTree()
-            Next
+            findString = cbSigStep1.Tag
+            SearchTree()
             Sig1Flag = False
         End If
 
@@ -146,12 +142,8 @@ Partial Public Class Main
         If Sig3Flag = True Then
             'check if selected item is equal to any functions in the array
             SearchSet = True
-            Dim n As Integer
-            For n = 0 To 14
-                findString = cbSigStep3.Items(n)
-
-                If findString = cbSigStep3.Tag Then SearchTree()
-            Next
+            findString = cbSigStep3.Tag
+            SearchTree()
             Sig3Flag = False
         End If
         If Sig3Flag = False Then
@@ -174,12 +166,8 @@ Partial Public Class Main
         Dim parentData As Integer
         If Sig4Flag = True Then
             SearchSet = True
-            Dim n As Integer
-            For n = 0 To 14
-                findString = cbSigStep4.Items(n)
-
-                If findString = cbSigStep4.Tag Then SearchTree()
-            Next
+            findString = cbSigStep4.Tag
+            SearchTree()
             Sig4Flag = False
         End If
         If Sig4Flag = False Then
@@ -201,12 +189,8 @@ Partial Public Class Main
         Dim parentData As Integer
         If Sig2Flag = True Then
             SearchSet = True
-            Dim n As Integer
-            For n = 0 To 14
-                findString = cbSigStep2.Items(n)
-
-                If findString = cbSigStep2.Tag Then SearchTree()
-            Next
+            findString = cbSigStep2.Tag
+            SearchTree()
             Sig2Flag = False
         End If
         If Sig2Flag = False Then
