@@ -1,6 +1,6 @@
-Namespace Startup
+Namespace My
 
-Partial Friend Class ApplicationHost
+Partial Friend Class MyApplication
     Inherits Microsoft.VisualBasic.ApplicationServices.ApplicationBase
 End Class
 End Namespace
