@@ -1,7 +1,6 @@
 Imports Brarevia
 Imports Licensing
 Imports Interop
-Imports UjqMytk8Lg66yKXfgA
 
 Public Class BrareviaTests
 

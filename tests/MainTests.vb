@@ -1,7 +1,7 @@
 Imports System.IO
 Imports project1
 Imports Interop
-Imports UjqMytk8Lg66yKXfgA
+Imports Licensing
 
 ' The program's main form, reached through its default instance as the modules reach it, shown as the
 ' program shows it and driven through its controls' own events. Each test closes the form, so the next

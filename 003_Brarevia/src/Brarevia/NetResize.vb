@@ -39,9 +39,9 @@ Public Class NetResize
         oKey.LicenseeName = sEmailAddress
         oKey.UserName = Environment.UserName
         If Not oKey.ValidateKey(sSecurityCode, nKeyType, bExpired, nRemainingDays) Then
-            MessageBox.Show(Interop.LicenseMessages.GetLicenseMessage(UjqMytk8Lg66yKXfgA.LicenseMessageKind.InvalidLicense))
+            MessageBox.Show(Interop.LicenseMessages.GetLicenseMessage(Licensing.LicenseMessageKind.InvalidLicense))
         ElseIf bExpired Then
-            MessageBox.Show(Interop.LicenseMessages.GetLicenseMessage(UjqMytk8Lg66yKXfgA.LicenseMessageKind.LicenseExpired))
+            MessageBox.Show(Interop.LicenseMessages.GetLicenseMessage(Licensing.LicenseMessageKind.LicenseExpired))
         Else
             blnLicensed = True
             szOriginalClient = oForm.ClientSize

@@ -24,14 +24,14 @@ Module LicenseMessages
 	''' <summary>
 	''' Retorna el mensaje correspondiente al estado de la licencia
 	''' </summary>
-	Public Function GetLicenseMessage(ByVal messageKind As UjqMytk8Lg66yKXfgA.LicenseMessageKind, Optional ByVal replacement As String = "") As String
+	Public Function GetLicenseMessage(ByVal messageKind As Licensing.LicenseMessageKind, Optional ByVal replacement As String = "") As String
 
 		Dim Response As String = ""
 
 		Select Case messageKind
-			Case UjqMytk8Lg66yKXfgA.LicenseMessageKind.InvalidLicense
+			Case Licensing.LicenseMessageKind.InvalidLicense
 				Response = StringDecoder.DecodeBase64Unicode("TQBpAHMAcwBpAG4AZwAgAG8AcgAgAGkAbgB2AGEAbABpAGQAIABMAGkAYwBlAG4AcwBlACAAaQBuAGYAbwByAG0AYQB0AGkAbwBuAA==")
-			Case UjqMytk8Lg66yKXfgA.LicenseMessageKind.LicenseExpired
+			Case Licensing.LicenseMessageKind.LicenseExpired
 				Response = StringDecoder.DecodeBase64Unicode("TABpAGMAZQBuAHMAZQAgAGUAeABwAGkAcgBlAGQA")
 			Case Else
 				Response = StringDecoder.DecodeBase64Unicode("VQBuAGsAbgBvAHcAIABlAHIAcgBvAHIA")

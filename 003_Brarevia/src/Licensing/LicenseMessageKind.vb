@@ -1,4 +1,4 @@
-Namespace UjqMytk8Lg66yKXfgA
+Namespace Licensing
 Friend Enum LicenseMessageKind As Integer
 
     InvalidLicense = 0
