@@ -110,14 +110,14 @@ Public Class Siren
     ''' the data. Bits 24-31 are ignored. For example, &amp;H737010 gives module &amp;H73, parameter
     ''' &amp;H70 and data &amp;H10, which decode to "Siren", "Tones" and "Hi/Low".
     ''' </summary>
-    Public Sub ProcessINFO(ByVal num As UInt32)
+    Public Sub ProcessINFO(ByVal iID As UInt32)
         ' Only sDATA is cleared here. sMID and sPID keep their earlier values when the module or
         ' parameter is not matched, and for parameters &H77 to &H7E, which never set sPID.
         sDATA = ""
         Dim CTL1_IP, CTL1_PID, CTL1_DATA As Byte
-        CTL1_IP = (num >> 16) And 255
-        CTL1_PID = (num >> 8) And 255
-        CTL1_DATA = (num >> 0) And 255
+        CTL1_IP = (iID >> 16) And 255
+        CTL1_PID = (iID >> 8) And 255
+        CTL1_DATA = (iID >> 0) And 255
         Try
             Select Case CTL1_IP
                 Case &H73
