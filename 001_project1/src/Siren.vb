@@ -114,12 +114,12 @@ Public Class Siren
         ' Only sDATA is cleared here. sMID and sPID keep their earlier values when the module or
         ' parameter is not matched, and for parameters &H77 to &H7E, which never set sPID.
         sDATA = ""
-        Dim CTL1_IP, CTL1_PID, CTL1_DATA As Byte
-        CTL1_IP = (iID >> 16) And 255
+        Dim CTL1_MID, CTL1_PID, CTL1_DATA As Byte
+        CTL1_MID = (iID >> 16) And 255
         CTL1_PID = (iID >> 8) And 255
         CTL1_DATA = (iID >> 0) And 255
         Try
-            Select Case CTL1_IP
+            Select Case CTL1_MID
                 Case &H73
                     sMID = "Siren"
                     Select Case CTL1_PID
