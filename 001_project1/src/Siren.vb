@@ -120,7 +120,7 @@ Public Class Siren
         CTL1_DATA = (iID >> 0) And 255
         Try
             Select Case CTL1_MID
-                Case &H73
+                Case uiMID
                     sMID = "Siren"
                     Select Case CTL1_PID
                         Case &H70
