@@ -116,7 +116,7 @@ Public Class LightBar
         Try
             ' sMID is set only for &H72. Any other MID keeps the previous sMID.
             Select Case MID
-                Case &H72
+                Case uiMID
                     sMID = nodeName
             End Select
 
