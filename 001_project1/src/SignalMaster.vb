@@ -124,10 +124,10 @@ Public Class SignalMaster
             ' &H74 and &H75 both give the node name, so front versus rear only appears in sPID.
             ' Unlisted MIDs fall back to "SignalMaster".
             Select Case uiMID
-                Case &H74US
+                Case LightbarRearMID
                     sMID = nodeName
 
-                Case &H75US
+                Case LightbarFrontMID
                     sMID = nodeName
 
                 Case &H78US
@@ -149,12 +149,12 @@ Public Class SignalMaster
             ' An unlisted PID leaves sPID and sDATA as the previous decode left them. PIDs
             ' &H56-&H59 never assign sPID.
             Select Case uiPID
-                Case &H50US
+                Case SM8HD
                     ' Only MIDs &H74 and &H75 set sPID here. Any other MID keeps the previous
                     ' sPID.
-                    If uiMID = &H74US Then
+                    If uiMID = LightbarRearMID Then
                         sPID = "8-Head LB Rear"
-                    ElseIf uiMID = &H75US Then
+                    ElseIf uiMID = LightbarFrontMID Then
                         sPID = "8-Head LB Front"
                     End If
                     ' Data 0-3 is OFF or an arrow, 4-17 is Warn Step 1-14, and 18-19 is a split.
@@ -201,10 +201,10 @@ Public Class SignalMaster
                         Case &H13US
                             sDATA = "SPLIT RIGHT"
                     End Select
-                Case &H51US
-                    If uiMID = &H74US Then
+                Case SM6HD
+                    If uiMID = LightbarRearMID Then
                         sPID = "6-Head LB Rear"
-                    ElseIf uiMID = &H75US Then
+                    ElseIf uiMID = LightbarFrontMID Then
                         sPID = "6-Head LB Front"
                     End If
                     Select Case uiDATA
