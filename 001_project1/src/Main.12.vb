@@ -127,16 +127,16 @@ Partial Public Class Main
 
         treePos = CBILS_System
 
-        ' The state is read before this handler changes it. 1 means the item is on and is being
-        ' removed, and 0 means it is being added. The handler sets the new state itself at the
-        ' end.
-        If cbILSFDimming.CheckState = 1 Then
+        ' The state is read before this handler changes it. Checked means the item is on and is
+        ' being removed, and Unchecked means it is being added. The handler sets the new state
+        ' itself at the end.
+        If cbILSFDimming.CheckState = CheckState.Checked Then
             SearchSet = True 'searchspecial function
             findString = "ILS Front Dimming"
             SearchTree()
         End If
 
-        If cbILSFDimming.CheckState = 0 Then
+        If cbILSFDimming.CheckState = CheckState.Unchecked Then
             ILSParent = ILSType
             treeChildData = "ILS Front Dimming"
 
@@ -159,13 +159,13 @@ Partial Public Class Main
 
         treePos = CBILS_System
 
-        If cbILSFLCutOff.CheckState = 1 Then
+        If cbILSFLCutOff.CheckState = CheckState.Checked Then
             SearchSet = True 'searchspecial function
             findString = "ILS Front Light Cutoff"
             SearchTree()
         End If
 
-        If cbILSFLCutOff.CheckState = 0 Then
+        If cbILSFLCutOff.CheckState = CheckState.Unchecked Then
             ILSParent = ILSType
             treeChildData = "ILS Front Light Cutoff"
 
@@ -186,13 +186,13 @@ Partial Public Class Main
 
         treePos = CBILS_System
 
-        If cbILSFlashingTD.CheckState = 1 Then
+        If cbILSFlashingTD.CheckState = CheckState.Checked Then
             SearchSet = True 'searchspecial function
             findString = "ILS Flashing Takedown"
             SearchTree()
         End If
 
-        If cbILSFlashingTD.CheckState = 0 Then
+        If cbILSFlashingTD.CheckState = CheckState.Unchecked Then
             ILSParent = ILSType
             treeChildData = "ILS Flashing Takedown"
 
@@ -213,13 +213,13 @@ Partial Public Class Main
 
         treePos = CBILS_System
 
-        If cbILSFWhiteCutOff.CheckState = 1 Then
+        If cbILSFWhiteCutOff.CheckState = CheckState.Checked Then
             SearchSet = True 'searchspecial function
             findString = "ILS White Light Cutoff"
             SearchTree()
         End If
 
-        If cbILSFWhiteCutOff.CheckState = 0 Then
+        If cbILSFWhiteCutOff.CheckState = CheckState.Unchecked Then
             ILSParent = ILSType
             treeChildData = "ILS White Light Cutoff"
 
@@ -247,7 +247,7 @@ Partial Public Class Main
         ' the Front ILS node is searched for and removed below instead.
         cbFILS.Checked = False
 
-        If cbSIFZ.CheckState = 1 Then
+        If cbSIFZ.CheckState = CheckState.Checked Then
             gbILSFront.Enabled = True
 
             ' Front SIFZ and Front ILS exclude each other. This node is added under the ILS system
@@ -263,7 +263,7 @@ Partial Public Class Main
 
         End If
 
-        If cbSIFZ.CheckState = 0 Then
+        If cbSIFZ.CheckState = CheckState.Unchecked Then
             gbILSFront.Enabled = False
             cbFILS.Enabled = True
             CheckBoxEnable("Front SIFZ")
@@ -289,7 +289,7 @@ Partial Public Class Main
         ' raises no Click event either.
         cbSIFZ.Checked = False
 
-        If cbFILS.CheckState = 1 Then
+        If cbFILS.CheckState = CheckState.Checked Then
             gbILSFront.Enabled = True
 
             node = New System.Windows.Forms.TreeNode("Front ILS")
@@ -301,7 +301,7 @@ Partial Public Class Main
             CheckBoxEnable("Front SIFZ")
         End If
 
-        If cbFILS.CheckState = 0 Then
+        If cbFILS.CheckState = CheckState.Unchecked Then
             gbILSFront.Enabled = False
             cbSIFZ.Enabled = True
             CheckBoxEnable("Front ILS")
@@ -325,7 +325,7 @@ Partial Public Class Main
         ' the item is added from cmbSIFZScene.
         If ILSType = "Front SIFZ" Then
 
-            If cbScene.CheckState = 1 Then
+            If cbScene.CheckState = CheckState.Checked Then
                 cbScene.CheckState = CheckState.Unchecked
                 ' Unchecking removes all three level entries, since only the combo box selection
                 ' shows which one was added.
@@ -344,13 +344,13 @@ Partial Public Class Main
 
         Else
 
-            If cbScene.CheckState = 1 Then
+            If cbScene.CheckState = CheckState.Checked Then
                 SearchSet = True 'searchspecial function
                 findString = "ILS Scene Light"
                 SearchTree()
             End If
 
-            If cbScene.CheckState = 0 Then
+            If cbScene.CheckState = CheckState.Unchecked Then
                 ' ILSParent is reset because a combo handler may have left it at "Front SIFZ".
                 ILSParent = "Front ILS"
                 treeChildData = "ILS Scene Light"
@@ -455,7 +455,7 @@ Partial Public Class Main
 
         If ILSType = "Front SIFZ" Then
 
-            If cbILSSceneLeft.CheckState = 1 Then
+            If cbILSSceneLeft.CheckState = CheckState.Checked Then
                 cbILSSceneLeft.CheckState = CheckState.Unchecked
                 clearcbSIFZSceneL()
                 cmbSIFZSceneL.Visible = False
@@ -471,13 +471,13 @@ Partial Public Class Main
 
         Else
 
-            If cbILSSceneLeft.CheckState = 1 Then
+            If cbILSSceneLeft.CheckState = CheckState.Checked Then
                 SearchSet = True 'searchspecial function
                 findString = "ILS Scene Left"
                 SearchTree()
             End If
 
-            If cbILSSceneLeft.CheckState = 0 Then
+            If cbILSSceneLeft.CheckState = CheckState.Unchecked Then
                 ' ILSParent is reset because a combo handler may have left it at "Front SIFZ".
                 ILSParent = "Front ILS"
                 treeChildData = "ILS Scene Left"
@@ -576,7 +576,7 @@ Partial Public Class Main
 
         If ILSType = "Front SIFZ" Then
 
-            If cbILSSceneRight.CheckState = 1 Then
+            If cbILSSceneRight.CheckState = CheckState.Checked Then
                 cbILSSceneRight.CheckState = CheckState.Unchecked
                 clearcbSIFZSceneR()
                 cmbSIFZSceneRight.Visible = False
@@ -591,13 +591,13 @@ Partial Public Class Main
 
         Else
 
-            If cbILSSceneRight.CheckState = 1 Then
+            If cbILSSceneRight.CheckState = CheckState.Checked Then
                 SearchSet = True 'searchspecial function
                 findString = "ILS Scene Right"
                 SearchTree()
             End If
 
-            If cbILSSceneRight.CheckState = 0 Then
+            If cbILSSceneRight.CheckState = CheckState.Unchecked Then
                 ' ILSParent is reset because a combo handler may have left it at "Front SIFZ".
                 ILSParent = "Front ILS"
                 treeChildData = "ILS Scene Right"
@@ -692,7 +692,7 @@ Partial Public Class Main
 
         If ILSType = "Front SIFZ" Then
 
-            If cbILSTakeDown.CheckState = 1 Then
+            If cbILSTakeDown.CheckState = CheckState.Checked Then
                 cbILSTakeDown.CheckState = CheckState.Unchecked
                 clearcbSIFZTakeDown()
                 cmbSIFZTD.Visible = False
@@ -707,13 +707,13 @@ Partial Public Class Main
 
         Else
 
-            If cbILSTakeDown.CheckState = 1 Then
+            If cbILSTakeDown.CheckState = CheckState.Checked Then
                 SearchSet = True 'searchspecial function
                 findString = "ILS Takedown"
                 SearchTree()
             End If
 
-            If cbILSTakeDown.CheckState = 0 Then
+            If cbILSTakeDown.CheckState = CheckState.Unchecked Then
                 ' ILSParent is reset because a combo handler may have left it at "Front SIFZ".
                 ILSParent = "Front ILS"
                 treeChildData = "ILS Takedown"
@@ -808,7 +808,7 @@ Partial Public Class Main
 
         If ILSType = "Front SIFZ" Then
 
-            If cbILSSteadyBurn.CheckState = 1 Then
+            If cbILSSteadyBurn.CheckState = CheckState.Checked Then
                 cbILSSteadyBurn.CheckState = CheckState.Unchecked
                 clearcbSIFZSteadyBurn()
                 cmbSIFZSteadyBurn.Visible = False
@@ -824,13 +824,13 @@ Partial Public Class Main
 
         Else
 
-            If cbILSSteadyBurn.CheckState = 1 Then
+            If cbILSSteadyBurn.CheckState = CheckState.Checked Then
                 SearchSet = True 'searchspecial function
                 findString = "ILS SteadyBurn"
                 SearchTree()
             End If
 
-            If cbILSSteadyBurn.CheckState = 0 Then
+            If cbILSSteadyBurn.CheckState = CheckState.Unchecked Then
                 ' ILSParent is reset because a combo handler may have left it at "Front SIFZ".
                 ILSParent = "Front ILS"
                 treeChildData = "ILS SteadyBurn"
@@ -914,7 +914,7 @@ Partial Public Class Main
 
         If ILSType = "Front SIFZ" Then
 
-            If cbILSFCruise.CheckState = 1 Then
+            If cbILSFCruise.CheckState = CheckState.Checked Then
                 cbILSFCruise.CheckState = CheckState.Unchecked
                 clearcbILSCruise()
                 cmbSIFZCruiseLight.Visible = False
@@ -931,13 +931,13 @@ Partial Public Class Main
 
         Else
 
-            If cbILSFCruise.CheckState = 1 Then
+            If cbILSFCruise.CheckState = CheckState.Checked Then
                 SearchSet = True 'searchspecial function
                 findString = "ILS Cruise Light"
                 SearchTree()
             End If
 
-            If cbILSFCruise.CheckState = 0 Then
+            If cbILSFCruise.CheckState = CheckState.Unchecked Then
                 ' ILSParent is reset because a combo handler may have left it at "Front SIFZ".
                 ILSParent = "Front ILS"
                 treeChildData = "ILS Cruise Light"
