@@ -15,7 +15,7 @@ Partial Public Class Main
         Dim i, j, k, l, m As Integer
 
         ' Use this rather than arrays of setup bools
-        Dim hefty As Boolean
+        Dim isMatch As Boolean
 
         FirstStr(1) = "Steady On"
         FirstStr(2) = "Flashing (75 FPM)"
@@ -80,11 +80,11 @@ Partial Public Class Main
                 ChildNode = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Item(k)
 
                 For i = 1 To 6
-                    ' Comparison binds tighter than And, so this reads hefty = (ChildNode.Text =
+                    ' Comparison binds tighter than And, so this reads isMatch = (ChildNode.Text =
                     ' FirstStr(i)) And (RelayStr IsNot ""). A category is cleared only when the
                     ' caller passes a non-empty string for it.
-                    hefty = ChildNode.Text = FirstStr(i) And RelayStr IsNot ""
-                    If hefty Then
+                    isMatch = ChildNode.Text = FirstStr(i) And RelayStr IsNot ""
+                    If isMatch Then
                         BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Remove(ChildNode)
                         ' Each call removes at most one node and then returns. A caller that needs
                         ' two categories cleared must call this twice.
@@ -92,22 +92,22 @@ Partial Public Class Main
                     End If
                 Next
                 For j = 7 To 8
-                    hefty = ChildNode.Text = FirstStr(j) And PhaseStr IsNot ""
-                    If hefty Then
+                    isMatch = ChildNode.Text = FirstStr(j) And PhaseStr IsNot ""
+                    If isMatch Then
                         BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Remove(ChildNode)
                         Return
                     End If
                 Next
                 For m = 9 To 10
-                    hefty = ChildNode.Text = FirstStr(m) And ActiveStr IsNot ""
-                    If hefty Then
+                    isMatch = ChildNode.Text = FirstStr(m) And ActiveStr IsNot ""
+                    If isMatch Then
                         BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Remove(ChildNode)
                         Return
                     End If
                 Next
                 For l = 11 To 12
-                    hefty = ChildNode.Text = FirstStr(l) And OffStr IsNot ""
-                    If hefty Then
+                    isMatch = ChildNode.Text = FirstStr(l) And OffStr IsNot ""
+                    If isMatch Then
                         BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Remove(ChildNode)
                         Return
                     End If
