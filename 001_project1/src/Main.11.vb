@@ -223,7 +223,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbSteadyOn_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rbSteadyOn.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         ' MouseClick fires even when the click leaves the button unchecked. Only a checked button
@@ -260,7 +259,6 @@ Partial Public Class Main
         RelayNodeTree("", " ", "", "")
 
         If rbSteadyOn.Checked = True Then
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             ' This adds under the same node that RelayNodeTree just cleared, so RelayPos and
             ' CBRelay must not change between the two steps.
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
@@ -277,7 +275,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rb75FPM_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rb75FPM.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rb75FPM.Checked = False Then Exit Sub
@@ -303,7 +300,6 @@ Partial Public Class Main
 
         If rb75FPM.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rb75FPM.Checked = True
@@ -315,7 +311,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rb90FPM_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rb90FPM.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rb90FPM.Checked = False Then Exit Sub
@@ -338,7 +333,6 @@ Partial Public Class Main
 
         If rb90FPM.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rb90FPM.Checked = True
@@ -350,7 +344,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rb120FPM_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rb120FPM.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rb120FPM.Checked = False Then Exit Sub
@@ -373,7 +366,6 @@ Partial Public Class Main
 
         If rb120FPM.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rb120FPM.Checked = True
@@ -385,7 +377,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rb200FPM_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rb200FPM.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rb200FPM.Checked = False Then Exit Sub
@@ -408,7 +399,6 @@ Partial Public Class Main
 
         If rb200FPM.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rb200FPM.Checked = True
@@ -420,7 +410,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rb300FPM_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rb300FPM.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rb300FPM.Checked = False Then Exit Sub
@@ -443,7 +432,6 @@ Partial Public Class Main
 
         If rb300FPM.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rb300FPM.Checked = True
@@ -455,7 +443,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbPhaseA_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rbPhaseA.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rbPhaseA.Checked = False Then Exit Sub
@@ -470,7 +457,6 @@ Partial Public Class Main
 
         If rbPhaseA.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rbPhaseA.Checked = True
@@ -482,7 +468,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbPhaseB_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rbPhaseB.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rbPhaseB.Checked = False Then Exit Sub
@@ -496,7 +481,6 @@ Partial Public Class Main
 
         If rbPhaseB.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rbPhaseB.Checked = True
@@ -508,7 +492,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbActiveHi_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rbActiveHi.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rbActiveHi.Checked = False Then Exit Sub
@@ -522,7 +505,6 @@ Partial Public Class Main
 
         If rbActiveHi.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rbActiveHi.Checked = True
@@ -534,7 +516,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbActiveLow_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles rbActiveLow.MouseClick
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rbActiveLow.Checked = False Then Exit Sub
@@ -549,7 +530,6 @@ Partial Public Class Main
 
         If rbActiveLow.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rbActiveLow.Checked = True
@@ -764,7 +744,6 @@ Partial Public Class Main
 #End Region
 #Region "SLP Module Config Events"
     Private Sub rbInverse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbInverse.Click
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rbInverse.Checked = False Then Exit Sub
@@ -780,7 +759,6 @@ Partial Public Class Main
 
         If rbInverse.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rbInverse.Checked = True
@@ -791,7 +769,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbOpenOff_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbOpenOff.Click
-        Dim ParentNode As Object
         Dim ChildStr As String
 
         If rbOpenOff.Checked = False Then Exit Sub
@@ -805,7 +782,6 @@ Partial Public Class Main
 
         If rbOpenOff.Checked = True Then
             'hold tree view as 'btnCfgView'
-            ParentNode = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(ChildStr)
             BtnCfgView.ExpandAll()
             rbOpenOff.Checked = True
