@@ -792,85 +792,45 @@ Partial Public Class Main
     End Sub
 
     Private Sub rbExtFedPulse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExtFedPulse.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
         ' CBExternal_Relay picks which external relay gets this mode.
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Fed Pulse"
         ' Every external relay choice sets relayPIDFlag to 1 before the tree update.
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Fed Pulse")
     End Sub
 
     Private Sub rbExt75fpm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExt75fpm.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Flashing 75 FPM"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Flashing 75 FPM")
     End Sub
 
     Private Sub rbExt90fpm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExt90fpm.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Flashing 90 FPM"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Flashing 90 FPM")
     End Sub
 
     Private Sub rbExt120fpm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExt120fpm.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Flashing 120 FPM"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Flashing 120 FPM")
     End Sub
 
     Private Sub rbExt200fpm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExt200fpm.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Flashing 200 FPM"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Flashing 200 FPM")
     End Sub
 
     Private Sub rbExt300fpm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExt300fpm.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Flashing 300 FPM"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Flashing 300 FPM")
     End Sub
 
     Private Sub rbExtActionFlash_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExtActionFlash.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Action Flash"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Action Flash")
     End Sub
 
     Private Sub rbExtASRFlash_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbExtASRFlash.Click
-        Dim ExtRelayNum As Object
-        Dim relayStr As Object
-
-        ExtRelayNum = CBExternal_Relay
-        relayStr = "Alternate Random"
         relayPIDFlag = 1
-        ExtRelayTree(ExtRelayNum, relayStr)
+        ExtRelayTree(CBExternal_Relay, "Alternate Random")
     End Sub
 
 #End Region
