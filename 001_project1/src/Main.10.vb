@@ -27,13 +27,13 @@ Partial Public Class Main
             Response = MsgBox(Msg1, Style, Title)
             If Response = MsgBoxResult.Yes Then
                 RelayClear()
-                Dim treeNodeIdx As Object
-                treeNodeIdx = BtnCfgView.Nodes.Item(CBRelay)
-                Dim RelayCount As Object = treeNodeIdx.Nodes.Count
+                Dim relayRoot As Object
+                relayRoot = BtnCfgView.Nodes.Item(CBRelay)
+                Dim RelayCount As Object = relayRoot.Nodes.Count
 
                 Dim testnode As TreeNode
 
-                If treeNodeIdx.Nodes.Count < 1 Then Exit Sub
+                If relayRoot.Nodes.Count < 1 Then Exit Sub
 
                 ' Looks for the tree entry whose text matches the selected item. RelayPos is
                 ' 1-based, so a match at index 2 gives RelayPos 3. With no match the loop ends and
@@ -123,18 +123,18 @@ Partial Public Class Main
     ''' </summary>
     Private Sub ExtRelayTree(ByVal ExtRelay As Integer, _
                     ByVal ExtRelayStr As String)
-        Dim CBStrobeIdx As TreeNode
-        Dim CBFlashAltIdx As TreeNode
-        CBStrobeIdx = BtnCfgView.Nodes(ExtRelay).Nodes(0)
-        If CBStrobeIdx.Nodes.Count < 1 Then
+        Dim firstChild As TreeNode
+        Dim grandchild As TreeNode
+        firstChild = BtnCfgView.Nodes(ExtRelay).Nodes(0)
+        If firstChild.Nodes.Count < 1 Then
             BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes.Add(ExtRelayStr)
             BtnCfgView.ExpandAll()
             cbExtAltFlashing.Enabled = True
             cbExtAltFlashing.CheckState = CheckState.Unchecked
         Else
             If BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes(0) Is Nothing = False Then
-                CBFlashAltIdx = BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes(0)
-                BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes.Remove(CBFlashAltIdx)
+                grandchild = BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes(0)
+                BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes.Remove(grandchild)
                 ' Disabled only for this pass; the final recursive call enables it again.
                 cbExtAltFlashing.Enabled = False
                 ExtRelayTree(ExtRelay, ExtRelayStr)
