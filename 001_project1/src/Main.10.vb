@@ -79,11 +79,9 @@ Partial Public Class Main
             treePos = CBRelay
             treeChildData = "Relay 10 Active Hi/Lo"
             FunctArrayIndex(treePos, treeChildData, "")
-            Dim treeNodeIdx As Object
-            treeNodeIdx = BtnCfgView.Nodes.Item(CBRelay)
             ' Counted after FunctArrayIndex has run, so RelayPos is the 1-based position of the
             ' last entry: three entries give 3, the same rule as iCount + 1 above.
-            RelayPos = treeNodeIdx.nodes.count
+            RelayPos = BtnCfgView.Nodes.Item(CBRelay).Nodes.Count
 
             LBHRelayFlag = False
             ' While this relay is set, the other two relay lists stay disabled. The overLoadBTN
@@ -307,7 +305,6 @@ Partial Public Class Main
 
     Private Sub cbExtAltFlashing_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbExtAltFlashing.Click
         Dim nodeIdx As Object
-        Dim AltRelay As Object
         ' Like the relay boxes, this ends in the opposite state to the one it finds. Adding the
         ' alternate relay also sets relayPIDFlag to 2.
         If cbExtAltFlashing.CheckState = CheckState.Checked Then
@@ -323,8 +320,7 @@ Partial Public Class Main
         If (cbExtAltFlashing.CheckState = CheckState.Unchecked) Then
 
             nodeIdx = CBExternal_Relay
-            AltRelay = "Alternate Relay"
-            BtnCfgView.Nodes.Item(nodeIdx).Nodes(0).Nodes.Add(AltRelay)
+            BtnCfgView.Nodes.Item(nodeIdx).Nodes(0).Nodes.Add("Alternate Relay")
             cbExtAltFlashing.CheckState = CheckState.Checked
             relayPIDFlag = 2
         Else
