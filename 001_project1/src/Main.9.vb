@@ -148,11 +148,10 @@ Partial Public Class Main
                 treePos = CBRelay
                 treeChildData = "Relay " & i & " Active Hi"
                 Call FunctArrayIndex(treePos, treeChildData, "")
-                Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
                 ' RelayPos is the child count after FunctArrayIndex, which is the 1-based position
                 ' of the last child. Three children give 3, the same numbering as x + 1 in the
                 ' edit path.
-                RelayPos = TN.nodes.count
+                RelayPos = BtnCfgView.Nodes.Item(CBRelay).Nodes.Count
                 LBHLRelayFlag = False
                 cbLBHRelay.Enabled = False
                 cbLBHLRelay.Enabled = False
@@ -228,8 +227,7 @@ DoneSearch:
                 treePos = CBRelay
                 treeChildData = "Relay " & y & " Active H/L"
                 Call FunctArrayIndex(treePos, treeChildData, "")
-                Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
-                RelayPos = TN.nodes.count
+                RelayPos = BtnCfgView.Nodes.Item(CBRelay).Nodes.Count
                 cbLBHRelay.Enabled = False
                 RelayHiLowEnable = False
                 cbLBHLRelay.Enabled = False
@@ -303,8 +301,7 @@ DoneSearch:
                 treePos = CBRelay
                 treeChildData = "Relay " & y & " Active High"
                 Call FunctArrayIndex(treePos, treeChildData, "")
-                Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
-                RelayPos = TN.nodes.count
+                RelayPos = BtnCfgView.Nodes.Item(CBRelay).Nodes.Count
                 LBHLRelayFlag = False
                 cbSSP2000LBHRelay.Enabled = False
                 cbSSP2000LBH2Relay.Enabled = False
@@ -376,8 +373,7 @@ DoneSearch:
                 treePos = CBRelay
                 treeChildData = "Relay " & i & " Active HI"
                 Call FunctArrayIndex(treePos, treeChildData, "")
-                Dim TN As Object = BtnCfgView.Nodes.Item(CBRelay)
-                RelayPos = TN.nodes.count
+                RelayPos = BtnCfgView.Nodes.Item(CBRelay).Nodes.Count
                 LBHLRelayFlag = False
                 cbSSP2000LBHRelay.Enabled = False
                 cbSSP2000LBH2Relay.Enabled = False
