@@ -41,8 +41,7 @@ Partial Public Class Main
                 ' funcPosition 3, 2 + 3 = 5 > 4, so the box is cleared and the tree is left as it
                 ' was.
                 If count + funcPosition > functionQty Then
-                    Dim intMsgStyle2 As Object = MsgBoxStyle.OkOnly
-                    MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", intMsgStyle2, "Button Function Overload")
+                    MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", MsgBoxStyle.OkOnly, "Button Function Overload")
                     cbRSMILSLower.CheckState = CheckState.Unchecked
                     Exit Sub
                 ElseIf cbRSMDiscrete.CheckState = CheckState.Unchecked Then
@@ -176,8 +175,7 @@ Partial Public Class Main
                 If cbRSMDiscret8HD.CheckState = CheckState.Checked Then
                     getCount()
                     If count + funcPosition > functionQty Then
-                        Dim intMsgStyle2 As Object = MsgBoxStyle.OkOnly
-                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", intMsgStyle2, "Button Function Overload")
+                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", MsgBoxStyle.OkOnly, "Button Function Overload")
                         cbRSMDiscret8HD.CheckState = CheckState.Unchecked
                         Exit Sub
                     End If
@@ -282,8 +280,7 @@ Partial Public Class Main
                 If cbRSMDiscret6HD.CheckState = CheckState.Checked Then
                     getCount()
                     If count + funcPosition > functionQty Then
-                        Dim intMsgStyle2 As Object = MsgBoxStyle.OkOnly
-                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", intMsgStyle2, "Button Function Overload")
+                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", MsgBoxStyle.OkOnly, "Button Function Overload")
                         cbRSMDiscret6HD.CheckState = CheckState.Unchecked
                         Exit Sub
                     End If
