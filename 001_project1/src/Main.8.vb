@@ -50,11 +50,9 @@ Partial Public Class Main
                 End If
                 treePos = CBSignalMaster
                 SMParent = "SM Rear Lower ILS"
-                Dim vTreeView As Object
-                vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
                 ' Read before Add, so smIndex is the index the new node gets. With 2 nodes already
                 ' under the signal-master branch, smIndex is 2.
-                smIndex = vTreeView.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
                 ' When count is 0 the sub-option boxes are opened through CheckBoxEnable.
@@ -80,9 +78,7 @@ Partial Public Class Main
                 findString = "SM Rear Lower ILS"
                 SearchTree()
                 ButtonFuctionScan()
-                Dim vTreeView As Object
-                vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = vTreeView.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 ' Once no signal-master node remains, SMchildData is reset and the split boxes are
                 ' released, so the next parent starts without carried-over settings.
                 If smIndex = 0 Then
@@ -179,7 +175,6 @@ Partial Public Class Main
                         cbRSMDiscret8HD.CheckState = CheckState.Unchecked
                         Exit Sub
                     End If
-                    Dim vTreeView As Object
                     ' Removing the 6-head parent first keeps at most one discrete parent under the
                     ' signal-master branch.
                     SearchSet = True
@@ -187,8 +182,7 @@ Partial Public Class Main
                     SearchTree()
                     treePos = CBSignalMaster
                     SMParent = "SM 8-Head Discrete"
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     BtnCfgView.Nodes(CBSignalMaster).Nodes.Add(SMParent)
                     BtnCfgView.ExpandAll()
                     If count = 0 Then
@@ -212,9 +206,7 @@ Partial Public Class Main
                     findString = "SM 8-Head Discrete"
                     SearchTree()
                     ButtonFuctionScan()
-                    Dim vTreeView As Object
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     If smIndex = 0 Then
                         SMchildData = ""
                     End If
@@ -284,7 +276,6 @@ Partial Public Class Main
                         cbRSMDiscret6HD.CheckState = CheckState.Unchecked
                         Exit Sub
                     End If
-                    Dim vTreeView As Object
                     ' Removing the 8-head parent first keeps at most one discrete parent under the
                     ' signal-master branch.
                     SearchSet = True
@@ -292,8 +283,7 @@ Partial Public Class Main
                     SearchTree()
                     treePos = CBSignalMaster
                     SMParent = "SM 6-Head Discrete"
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     BtnCfgView.Nodes(CBSignalMaster).Nodes.Add(SMParent)
                     BtnCfgView.ExpandAll()
                     If count = 0 Then
@@ -317,9 +307,7 @@ Partial Public Class Main
                     findString = "SM 6-Head Discrete"
                     SearchTree()
                     ButtonFuctionScan()
-                    Dim vTreeView As Object
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     If smIndex = 0 Then
                         SMchildData = ""
                     End If
