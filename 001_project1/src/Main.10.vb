@@ -27,13 +27,13 @@ Partial Public Class Main
             Response = MsgBox(Msg1, Style, Title)
             If Response = MsgBoxResult.Yes Then
                 RelayClear()
-                Dim treeNodeIdx As Object
-                treeNodeIdx = BtnCfgView.Nodes.Item(CBRelay)
-                Dim RelayCount As Object = treeNodeIdx.Nodes.Count
+                Dim relayRoot As Object
+                relayRoot = BtnCfgView.Nodes.Item(CBRelay)
+                Dim RelayCount As Object = relayRoot.Nodes.Count
 
                 Dim testnode As TreeNode
 
-                If treeNodeIdx.Nodes.Count < 1 Then Exit Sub
+                If relayRoot.Nodes.Count < 1 Then Exit Sub
 
                 ' Looks for the tree entry whose text matches the selected item. RelayPos is
                 ' 1-based, so a match at index 2 gives RelayPos 3. With no match the loop ends and
@@ -79,11 +79,9 @@ Partial Public Class Main
             treePos = CBRelay
             treeChildData = "Relay 10 Active Hi/Lo"
             FunctArrayIndex(treePos, treeChildData, "")
-            Dim treeNodeIdx As Object
-            treeNodeIdx = BtnCfgView.Nodes.Item(CBRelay)
             ' Counted after FunctArrayIndex has run, so RelayPos is the 1-based position of the
             ' last entry: three entries give 3, the same rule as iCount + 1 above.
-            RelayPos = treeNodeIdx.nodes.count
+            RelayPos = BtnCfgView.Nodes.Item(CBRelay).Nodes.Count
 
             LBHRelayFlag = False
             ' While this relay is set, the other two relay lists stay disabled. The overLoadBTN
@@ -123,18 +121,18 @@ Partial Public Class Main
     ''' </summary>
     Private Sub ExtRelayTree(ByVal ExtRelay As Integer, _
                     ByVal ExtRelayStr As String)
-        Dim CBStrobeIdx As TreeNode
-        Dim CBFlashAltIdx As TreeNode
-        CBStrobeIdx = BtnCfgView.Nodes(ExtRelay).Nodes(0)
-        If CBStrobeIdx.Nodes.Count < 1 Then
+        Dim firstChild As TreeNode
+        Dim grandchild As TreeNode
+        firstChild = BtnCfgView.Nodes(ExtRelay).Nodes(0)
+        If firstChild.Nodes.Count < 1 Then
             BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes.Add(ExtRelayStr)
             BtnCfgView.ExpandAll()
             cbExtAltFlashing.Enabled = True
             cbExtAltFlashing.CheckState = CheckState.Unchecked
         Else
             If BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes(0) Is Nothing = False Then
-                CBFlashAltIdx = BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes(0)
-                BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes.Remove(CBFlashAltIdx)
+                grandchild = BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes(0)
+                BtnCfgView.Nodes(ExtRelay).Nodes(0).Nodes.Remove(grandchild)
                 ' Disabled only for this pass; the final recursive call enables it again.
                 cbExtAltFlashing.Enabled = False
                 ExtRelayTree(ExtRelay, ExtRelayStr)
@@ -307,7 +305,6 @@ Partial Public Class Main
 
     Private Sub cbExtAltFlashing_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbExtAltFlashing.Click
         Dim nodeIdx As Object
-        Dim AltRelay As Object
         ' Like the relay boxes, this ends in the opposite state to the one it finds. Adding the
         ' alternate relay also sets relayPIDFlag to 2.
         If cbExtAltFlashing.CheckState = CheckState.Checked Then
@@ -323,8 +320,7 @@ Partial Public Class Main
         If (cbExtAltFlashing.CheckState = CheckState.Unchecked) Then
 
             nodeIdx = CBExternal_Relay
-            AltRelay = "Alternate Relay"
-            BtnCfgView.Nodes.Item(nodeIdx).Nodes(0).Nodes.Add(AltRelay)
+            BtnCfgView.Nodes.Item(nodeIdx).Nodes(0).Nodes.Add("Alternate Relay")
             cbExtAltFlashing.CheckState = CheckState.Checked
             relayPIDFlag = 2
         Else

@@ -41,8 +41,7 @@ Partial Public Class Main
                 ' funcPosition 3, 2 + 3 = 5 > 4, so the box is cleared and the tree is left as it
                 ' was.
                 If count + funcPosition > functionQty Then
-                    Dim intMsgStyle2 As Object = MsgBoxStyle.OkOnly
-                    MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", intMsgStyle2, "Button Function Overload")
+                    MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", MsgBoxStyle.OkOnly, "Button Function Overload")
                     cbRSMILSLower.CheckState = CheckState.Unchecked
                     Exit Sub
                 ElseIf cbRSMDiscrete.CheckState = CheckState.Unchecked Then
@@ -51,11 +50,9 @@ Partial Public Class Main
                 End If
                 treePos = CBSignalMaster
                 SMParent = "SM Rear Lower ILS"
-                Dim vTreeView As Object
-                vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
                 ' Read before Add, so smIndex is the index the new node gets. With 2 nodes already
                 ' under the signal-master branch, smIndex is 2.
-                smIndex = vTreeView.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
                 ' When count is 0 the sub-option boxes are opened through CheckBoxEnable.
@@ -81,9 +78,7 @@ Partial Public Class Main
                 findString = "SM Rear Lower ILS"
                 SearchTree()
                 ButtonFuctionScan()
-                Dim vTreeView As Object
-                vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = vTreeView.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 ' Once no signal-master node remains, SMchildData is reset and the split boxes are
                 ' released, so the next parent starts without carried-over settings.
                 If smIndex = 0 Then
@@ -176,12 +171,10 @@ Partial Public Class Main
                 If cbRSMDiscret8HD.CheckState = CheckState.Checked Then
                     getCount()
                     If count + funcPosition > functionQty Then
-                        Dim intMsgStyle2 As Object = MsgBoxStyle.OkOnly
-                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", intMsgStyle2, "Button Function Overload")
+                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", MsgBoxStyle.OkOnly, "Button Function Overload")
                         cbRSMDiscret8HD.CheckState = CheckState.Unchecked
                         Exit Sub
                     End If
-                    Dim vTreeView As Object
                     ' Removing the 6-head parent first keeps at most one discrete parent under the
                     ' signal-master branch.
                     SearchSet = True
@@ -189,8 +182,7 @@ Partial Public Class Main
                     SearchTree()
                     treePos = CBSignalMaster
                     SMParent = "SM 8-Head Discrete"
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     BtnCfgView.Nodes(CBSignalMaster).Nodes.Add(SMParent)
                     BtnCfgView.ExpandAll()
                     If count = 0 Then
@@ -214,9 +206,7 @@ Partial Public Class Main
                     findString = "SM 8-Head Discrete"
                     SearchTree()
                     ButtonFuctionScan()
-                    Dim vTreeView As Object
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     If smIndex = 0 Then
                         SMchildData = ""
                     End If
@@ -282,12 +272,10 @@ Partial Public Class Main
                 If cbRSMDiscret6HD.CheckState = CheckState.Checked Then
                     getCount()
                     If count + funcPosition > functionQty Then
-                        Dim intMsgStyle2 As Object = MsgBoxStyle.OkOnly
-                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", intMsgStyle2, "Button Function Overload")
+                        MsgBox("A Maximum of " + CStr(functionQty) + " Functions allowed Per Button", MsgBoxStyle.OkOnly, "Button Function Overload")
                         cbRSMDiscret6HD.CheckState = CheckState.Unchecked
                         Exit Sub
                     End If
-                    Dim vTreeView As Object
                     ' Removing the 8-head parent first keeps at most one discrete parent under the
                     ' signal-master branch.
                     SearchSet = True
@@ -295,8 +283,7 @@ Partial Public Class Main
                     SearchTree()
                     treePos = CBSignalMaster
                     SMParent = "SM 6-Head Discrete"
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     BtnCfgView.Nodes(CBSignalMaster).Nodes.Add(SMParent)
                     BtnCfgView.ExpandAll()
                     If count = 0 Then
@@ -320,9 +307,7 @@ Partial Public Class Main
                     findString = "SM 6-Head Discrete"
                     SearchTree()
                     ButtonFuctionScan()
-                    Dim vTreeView As Object
-                    vTreeView = BtnCfgView.Nodes.Item(CBSignalMaster)
-                    smIndex = vTreeView.Nodes.Count
+                    smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                     If smIndex = 0 Then
                         SMchildData = ""
                     End If
