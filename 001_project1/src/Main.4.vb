@@ -39,14 +39,14 @@ Partial Public Class Main
         ToolStripMenuItem12.Enabled = False
         openFlag = False
         configChange = False
-        RelayPos = CByte(0) 'used when radio buttons are clicked not used in this version
+        RelayPos = 0 'used when radio buttons are clicked not used in this version
         chRevision = ""
 
         ipPollTimer = 10
-        pidData = CByte(0) 'need this
+        pidData = 0 'need this
         funcPosition = 0
         sirenStepFlag = 1
-        lbFlag = CByte(0)
+        lbFlag = 0
         Sig1Flag = False
         escFlag = False
         errorFlag = False
