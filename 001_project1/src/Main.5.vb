@@ -930,8 +930,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub btnEndTesting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEndTesting.Click
-        Dim BTN_402c = 0
-        Dim Warn = False
 
         ' Leaves test mode. Esc comes back, and the tabs and button controls are enabled again
         ' and the button controls shown, as Cancel Changes shows them, before the tree is cleared.
