@@ -238,10 +238,9 @@ Partial Public Class Main
 
                 treePos = CBSignalMaster
                 SMParent = "SM Rear Lightbar"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
                 ' Read before Add, so smIndex equals the index the new node receives. For example,
                 ' it is 2 when two sources are already listed.
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -274,9 +273,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 ' With no sources left, the remembered option is cleared so the next source added
                 ' starts without it.
                 If smIndex = 0 Then
@@ -329,8 +326,7 @@ Partial Public Class Main
 
                 treePos = CBSignalMaster
                 SMParent = "SM Front Lightbar"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -359,9 +355,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                 End If
@@ -411,8 +405,7 @@ Partial Public Class Main
 
                 treePos = CBSignalMaster
                 SMParent = "SM Front CN SignalMaster"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -440,9 +433,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                 End If
@@ -490,8 +481,7 @@ Partial Public Class Main
 
                 treePos = CBSignalMaster
                 SMParent = "SM Rear CN SignalMaster"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -519,9 +509,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                 End If
@@ -576,8 +564,7 @@ Partial Public Class Main
 
                 treePos = CBSignalMaster
                 SMParent = "SM Rear Upper ILS"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -607,9 +594,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                     ' The splits come back only once the SignalMaster node is empty, not when just
