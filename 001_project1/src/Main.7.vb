@@ -229,9 +229,7 @@ Partial Public Class Main
                 ' The limit is checked before any node is added, so a refused check leaves the
                 ' tree unchanged.
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbRSMLightbar.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
@@ -317,9 +315,7 @@ Partial Public Class Main
             If cbFSMLightbar.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbFSMLightbar.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
@@ -396,9 +392,7 @@ Partial Public Class Main
             If cbSpectraLUXSMF.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbSpectraLUXSMF.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
@@ -472,9 +466,7 @@ Partial Public Class Main
             If cbSpectraLUXSMR.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbSpectraLUXSMR.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
@@ -550,9 +542,7 @@ Partial Public Class Main
             If cbRSMILSUpper.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbRSMILSUpper.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
