@@ -229,19 +229,16 @@ Partial Public Class Main
                 ' The limit is checked before any node is added, so a refused check leaves the
                 ' tree unchanged.
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbRSMLightbar.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
 
                 treePos = CBSignalMaster
                 SMParent = "SM Rear Lightbar"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
                 ' Read before Add, so smIndex equals the index the new node receives. For example,
                 ' it is 2 when two sources are already listed.
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -274,9 +271,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 ' With no sources left, the remembered option is cleared so the next source added
                 ' starts without it.
                 If smIndex = 0 Then
@@ -320,17 +315,14 @@ Partial Public Class Main
             If cbFSMLightbar.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbFSMLightbar.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
 
                 treePos = CBSignalMaster
                 SMParent = "SM Front Lightbar"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -359,9 +351,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                 End If
@@ -402,17 +392,14 @@ Partial Public Class Main
             If cbSpectraLUXSMF.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbSpectraLUXSMF.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
 
                 treePos = CBSignalMaster
                 SMParent = "SM Front CN SignalMaster"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -440,9 +427,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                 End If
@@ -481,17 +466,14 @@ Partial Public Class Main
             If cbSpectraLUXSMR.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbSpectraLUXSMR.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
 
                 treePos = CBSignalMaster
                 SMParent = "SM Rear CN SignalMaster"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -519,9 +501,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                 End If
@@ -562,9 +542,7 @@ Partial Public Class Main
             If cbRSMILSUpper.CheckState = CheckState.Checked Then
                 Call getCount()
                 If count + funcPosition > functionQty Then
-                    Dim style
-                    style = vbOKOnly
-                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", style, "Button Function Overload")
+                    MsgBox("A Maximum of " & functionQty & " Functions allowed Per Button", vbOKOnly, "Button Function Overload")
                     cbRSMILSUpper.CheckState = CheckState.Unchecked
                     Exit Sub
                 End If
@@ -576,8 +554,7 @@ Partial Public Class Main
 
                 treePos = CBSignalMaster
                 SMParent = "SM Rear Upper ILS"
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Add(SMParent)
                 BtnCfgView.ExpandAll()
 
@@ -607,9 +584,7 @@ Partial Public Class Main
                 SearchTree()
                 ButtonFuctionScan()
 
-                Dim SMchild2 As Object = BtnCfgView.Nodes.Item(CBSignalMaster)
-
-                smIndex = SMchild2.Nodes.Count
+                smIndex = BtnCfgView.Nodes.Item(CBSignalMaster).Nodes.Count
                 If smIndex = 0 Then
                     SMchildData = ""
                     ' The splits come back only once the SignalMaster node is empty, not when just
