@@ -238,34 +238,34 @@ Public Class Relay
             bit1 = IsBitSet(dataByte, 1)
             bit0 = IsBitSet(dataByte, 0)
 
-            Dim _3, _2, _1, _0 As String
-            _3 = ""
-            _2 = ""
-            _1 = ""
-            _0 = ""
+            Dim offText, phaseText, activeText, onOffText As String
+            offText = ""
+            phaseText = ""
+            activeText = ""
+            onOffText = ""
             If bit3 = True Then
-                _3 = "Inverse Off"
+                offText = "Inverse Off"
             ElseIf bit3 = False Then
-                _3 = "Open Off"
+                offText = "Open Off"
             End If
             If bit2 = True Then
-                _2 = "Phase A"
+                phaseText = "Phase A"
             ElseIf bit2 = False Then
-                _2 = "Phase B"
+                phaseText = "Phase B"
             End If
             If bit1 = True Then
-                _1 = "Active Hi"
+                activeText = "Active Hi"
             ElseIf bit1 = False Then
-                _1 = "Active Low"
+                activeText = "Active Low"
             End If
             If bit0 = True Then
-                _0 = "ON"
+                onOffText = "ON"
             ElseIf bit0 = False Then
-                _0 = "OFF"
+                onOffText = "OFF"
             End If
 
             ' Arguments are passed lowest bit first, in the order of FormatString's parameters.
-            FormatString(_0, _1, _2, _3)
+            FormatString(onOffText, activeText, phaseText, offText)
         Catch ex As Exception
             Trace.TraceError("Relay Error: {0}", ex.ToString)
         End Try
