@@ -120,8 +120,8 @@ Module XMLControl
     'READ XML FILE
     '*************************
     Public Sub XMLRead()
-        Dim Button As String = Nothing
-        Dim Data As Integer = 0
+        Dim convertMsg As String = Nothing
+        Dim buttonCount As Integer = 0
         Dim contHD As String = Nothing
         Dim reader As New Xml.XmlTextReader(Main.fileName)
         Dim xmlHD As String = Nothing
@@ -138,7 +138,7 @@ Module XMLControl
                             ' (Button1 to Button15, ButtonSM, ButtonWarn). 32 buttons give 32 + 1
                             ' + 17 = 50, and 27 buttons give 27 + 1 + 17 = 45. BtnFunc does not
                             ' match.
-                            Data = Data + 1
+                            buttonCount = buttonCount + 1
                         End If
                         If reader.Name = ("ControlHeadTyp") Then
                             ' ReadInnerXml leaves the reader on the node after this element's end
@@ -171,7 +171,7 @@ Module XMLControl
                             ' This only sets the prompt text; the prompt itself is shown only when
                             ' the button count is 45.
                             If ControlHeadType.StartsWith("1") Or ControlHeadType = "" Then
-                                Button = "Your file is no longer supported would you like to convert it? "
+                                convertMsg = "Your file is no longer supported would you like to convert it? "
                             End If
 
                         End If
@@ -189,16 +189,16 @@ Module XMLControl
         reader.Close()
         ' Only a count of 45 (27 buttons) or 50 (32 buttons) loads anything. Any other count
         ' leaves the current setup unchanged and shows no message.
-        If Data = 45 Then
+        If buttonCount = 45 Then
             Dim msgsTitle As String = "SSP Version 1.0"
             Dim msgsStyle As MsgBoxStyle = MsgBoxStyle.YesNo
             ArraySize = 27
-            ' Button is still Nothing when no SoftwareVer set it; VB's = treats Nothing as "", so
+            ' convertMsg is still Nothing when no SoftwareVer set it; VB's = treats Nothing as "", so
             ' the default prompt text is used.
-            If Button = "" Then
-                Button = "Your file is no longer supported would you like to convert it?"
+            If convertMsg = "" Then
+                convertMsg = "Your file is no longer supported would you like to convert it?"
             End If
-            Dim MsgBoxResp As MsgBoxResult = MsgBox(Button, msgsStyle, msgsTitle)
+            Dim MsgBoxResp As MsgBoxResult = MsgBox(convertMsg, msgsStyle, msgsTitle)
             ' If user chooses to convert a 1.0 config load with file name set to default
             'SET MsgResponseFlag to track if user picks to load defaults if user denies converting filename is set to default
             If MsgBoxResp = MsgBoxResult.Yes Then
@@ -221,7 +221,7 @@ Module XMLControl
 
             End If
 
-        ElseIf Data = 50 Then
+        ElseIf buttonCount = 50 Then
             ArraySize = 32
             Try
                 XMLReadNew()
