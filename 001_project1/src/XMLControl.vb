@@ -298,10 +298,10 @@ Module XMLControl
                                 allData(ArrayPosition).Reserve3 = xmlnode.ChildNodes(intCount - 1).ChildNodes(7).FirstChild.InnerText
 
                                 Dim funcNode As String
-                                ' uuuCount advances only on a name match, so strData is filled
+                                ' funcCount advances only on a name match, so strData is filled
                                 ' from index 0 without gaps even when some Func positions are
                                 ' skipped.
-                                Dim uuuCount As Integer = 0
+                                Dim funcCount As Integer = 0
 
                                 ' Count button data and assign
                                 For b = 1 To xmlnode.FirstChild.LastChild.ChildNodes.Count 'COUNT NUMBER OF FUNCTIONS PER BUTTON, 20 PER BUTTON. 
@@ -321,20 +321,20 @@ Module XMLControl
                                         ' compare file button name
                                         'intCount - 1 points to children within .ssc file
                                         mVer = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functMID = mVer
+                                        allData(ArrayPosition).strData(funcCount).functMID = mVer
 
 
                                         mPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functPID = mPID
+                                        allData(ArrayPosition).strData(funcCount).functPID = mPID
 
                                         mData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functData = mData
+                                        allData(ArrayPosition).strData(funcCount).functData = mData
 
 
                                         mCheckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functckSum = mCheckSum
+                                        allData(ArrayPosition).strData(funcCount).functckSum = mCheckSum
 
-                                        uuuCount = uuuCount + 1
+                                        funcCount = funcCount + 1
                                     End If
                                 Next
 
