@@ -240,10 +240,6 @@ Module XMLControl
         xmlData.Load(Main.fileName) 'CREATE NODELIST WITH LOADED XML FILE        
         Dim xmlnode As Xml.XmlNode
         Dim userVerName As String
-        Dim mVer As String
-        Dim mPID As String
-        Dim mData As String
-        Dim mCheckSum As String
         Dim btnNode As String 'COMPARISON STRING AND NODE DIMENSION 
         xmlnode = xmlData.DocumentElement
         ' Any other root element makes the user pick another file. A cancelled dialog falls back
@@ -272,9 +268,7 @@ Module XMLControl
                             ' ArrayPosition below. Matching is by name, so button order within the
                             ' first ArraySize children does not matter.
                             btnNode = "Button" & allData(ArrayPosition).PIDBtnNum 'SET btnNode EQUAL TO THE BUTTONS PID NUMBER
-                            Dim strCount As String
-                            strCount = xmlnode.ChildNodes(intCount - 1).LocalName 'READ XMLNODES CHILDNODE NAME AND ASSIGN TO strCount
-                            If btnNode = strCount Then 'IF CURRENT BUTTON COMPARE TO CHILD NODE NAME UNTIL MATCHED
+                            If btnNode = xmlnode.ChildNodes(intCount - 1).LocalName Then 'IF CURRENT BUTTON COMPARE TO CHILD NODE NAME UNTIL MATCHED
                                 'READ IN CHILDNODES VALUES FOR THE CORRESPONDING FUNCTION BUTTON(ORDER MATTERS) AND ASSIGN TO VARIABLEs
                                 allData(ArrayPosition).MIDhd = xmlnode.ChildNodes(intCount - 1).ChildNodes(0).FirstChild.InnerText
                                 ' The stored PIDBtn (child 1) is not read; the button number is
@@ -320,19 +314,15 @@ Module XMLControl
 
                                         ' compare file button name
                                         'intCount - 1 points to children within .ssc file
-                                        mVer = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(funcCount).functMID = mVer
+                                        allData(ArrayPosition).strData(funcCount).functMID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
 
 
-                                        mPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(funcCount).functPID = mPID
+                                        allData(ArrayPosition).strData(funcCount).functPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
 
-                                        mData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(funcCount).functData = mData
+                                        allData(ArrayPosition).strData(funcCount).functData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
 
 
-                                        mCheckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(funcCount).functckSum = mCheckSum
+                                        allData(ArrayPosition).strData(funcCount).functckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
 
                                         funcCount = funcCount + 1
                                     End If
