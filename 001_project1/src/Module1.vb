@@ -41,6 +41,6 @@ Module Module1
     Public ArrayPosition As Integer
     Public dataOffPos As Integer
     Public treePos As Integer
-    Public treeChildData As String = CStr(20)
+    Public treeChildData As String = "20"
 
 End Module
