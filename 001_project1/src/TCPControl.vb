@@ -1101,7 +1101,7 @@ Module TCPControl
 
             Dim originalText As String
             Dim Code As String
-            Dim TimeDate2 As String
+            Dim lastProgrammed As String
 
 
 
@@ -1116,14 +1116,14 @@ Module TCPControl
 
             If Code <> "-1" Then
                 ' For "A.ssc X", tmStampCtr is 1. displayName becomes "A.ssc", keeping the
-                ' extension, and TimeDate2 becomes "X", skipping the extension and the one
+                ' extension, and lastProgrammed becomes "X", skipping the extension and the one
                 ' separator character after it.
                 Main.displayName = timeDate.Remove(tmStampCtr + 4)
-                ' On the send path the trailing vbNullChar is still part of TimeDate2 and is shown
+                ' On the send path the trailing vbNullChar is still part of lastProgrammed and is shown
                 ' in TextBox2.
-                TimeDate2 = timeDate.Remove(0, tmStampCtr + 5)
-                If TimeDate2 <> "" Then
-                    Main.TextBox2.Text = "Control Pad Was Last Programmed On: " & Environment.NewLine & TimeDate2
+                lastProgrammed = timeDate.Remove(0, tmStampCtr + 5)
+                If lastProgrammed <> "" Then
+                    Main.TextBox2.Text = "Control Pad Was Last Programmed On: " & Environment.NewLine & lastProgrammed
                 End If
 
                 Main.btnFSLogo.TextDescrCB.Text = Main.displayName
