@@ -239,16 +239,16 @@ Module XMLControl
         Dim xmlPath As String = Main.fileName 'DEFINE PATH 
         xmlData.Load(Main.fileName) 'CREATE NODELIST WITH LOADED XML FILE        
         Dim xmlnode As Xml.XmlNode
-        Dim userVerName As String
+        Dim userMsg As String
         Dim btnNode As String 'COMPARISON STRING AND NODE DIMENSION 
         xmlnode = xmlData.DocumentElement
         ' Any other root element makes the user pick another file. A cancelled dialog falls back
         ' to Default.ssc, and the method then calls itself on the chosen file.
         If xmlnode.LocalName <> "FunctionButtonData" Then
-            userVerName = "The file choosen is not a SmartSiren Platinum configuration"
+            userMsg = "The file choosen is not a SmartSiren Platinum configuration"
             Dim msgsStyle As MsgBoxStyle = MsgBoxStyle.Critical
             Dim msgsTitle As String = "Incorrect configuration format"
-            MsgBox(userVerName, msgsStyle, msgsTitle)
+            MsgBox(userMsg, msgsStyle, msgsTitle)
             Main.OpenFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
             Main.OpenFileDialog1.ShowDialog()
             Main.fileName = Main.OpenFileDialog1.FileName
@@ -338,12 +338,12 @@ Module XMLControl
                         ' is Nothing or a child index past the end. Fields already assigned for
                         ' earlier buttons stay set.
                         Trace.TraceError(ex.ToString)
-                        userVerName = "Your configuration file is corrupt, Please load default configuration"
+                        userMsg = "Your configuration file is corrupt, Please load default configuration"
                         Dim msgsStyle As MsgBoxStyle = MsgBoxStyle.Critical
                         Dim msgsTitle As String = "Incorrect Configuration Format"
                         ' A Critical box has only an OK button, so this always exits, skipping the
                         ' button labels and the ArrayPosition reset.
-                        If (MsgBox(userVerName, msgsStyle, msgsTitle) = MsgBoxResult.Ok) Then
+                        If (MsgBox(userMsg, msgsStyle, msgsTitle) = MsgBoxResult.Ok) Then
                             Exit Sub
                         End If
                     End Try
