@@ -120,8 +120,8 @@ Module XMLControl
     'READ XML FILE
     '*************************
     Public Sub XMLRead()
-        Dim Button As String = Nothing
-        Dim Data As Integer = 0
+        Dim convertMsg As String = Nothing
+        Dim buttonCount As Integer = 0
         Dim contHD As String = Nothing
         Dim reader As New Xml.XmlTextReader(Main.fileName)
         Dim xmlHD As String = Nothing
@@ -138,7 +138,7 @@ Module XMLControl
                             ' (Button1 to Button15, ButtonSM, ButtonWarn). 32 buttons give 32 + 1
                             ' + 17 = 50, and 27 buttons give 27 + 1 + 17 = 45. BtnFunc does not
                             ' match.
-                            Data = Data + 1
+                            buttonCount = buttonCount + 1
                         End If
                         If reader.Name = ("ControlHeadTyp") Then
                             ' ReadInnerXml leaves the reader on the node after this element's end
@@ -171,7 +171,7 @@ Module XMLControl
                             ' This only sets the prompt text; the prompt itself is shown only when
                             ' the button count is 45.
                             If ControlHeadType.StartsWith("1") Or ControlHeadType = "" Then
-                                Button = "Your file is no longer supported would you like to convert it? "
+                                convertMsg = "Your file is no longer supported would you like to convert it? "
                             End If
 
                         End If
@@ -189,16 +189,16 @@ Module XMLControl
         reader.Close()
         ' Only a count of 45 (27 buttons) or 50 (32 buttons) loads anything. Any other count
         ' leaves the current setup unchanged and shows no message.
-        If Data = 45 Then
+        If buttonCount = 45 Then
             Dim msgsTitle As String = "SSP Version 1.0"
             Dim msgsStyle As MsgBoxStyle = MsgBoxStyle.YesNo
             ArraySize = 27
-            ' Button is still Nothing when no SoftwareVer set it; VB's = treats Nothing as "", so
+            ' convertMsg is still Nothing when no SoftwareVer set it; VB's = treats Nothing as "", so
             ' the default prompt text is used.
-            If Button = "" Then
-                Button = "Your file is no longer supported would you like to convert it?"
+            If convertMsg = "" Then
+                convertMsg = "Your file is no longer supported would you like to convert it?"
             End If
-            Dim MsgBoxResp As MsgBoxResult = MsgBox(Button, msgsStyle, msgsTitle)
+            Dim MsgBoxResp As MsgBoxResult = MsgBox(convertMsg, msgsStyle, msgsTitle)
             ' If user chooses to convert a 1.0 config load with file name set to default
             'SET MsgResponseFlag to track if user picks to load defaults if user denies converting filename is set to default
             If MsgBoxResp = MsgBoxResult.Yes Then
@@ -221,7 +221,7 @@ Module XMLControl
 
             End If
 
-        ElseIf Data = 50 Then
+        ElseIf buttonCount = 50 Then
             ArraySize = 32
             Try
                 XMLReadNew()
@@ -239,20 +239,16 @@ Module XMLControl
         Dim xmlPath As String = Main.fileName 'DEFINE PATH 
         xmlData.Load(Main.fileName) 'CREATE NODELIST WITH LOADED XML FILE        
         Dim xmlnode As Xml.XmlNode
-        Dim userVerName As String
-        Dim mVer As String
-        Dim mPID As String
-        Dim mData As String
-        Dim mCheckSum As String
+        Dim userMsg As String
         Dim btnNode As String 'COMPARISON STRING AND NODE DIMENSION 
         xmlnode = xmlData.DocumentElement
         ' Any other root element makes the user pick another file. A cancelled dialog falls back
         ' to Default.ssc, and the method then calls itself on the chosen file.
         If xmlnode.LocalName <> "FunctionButtonData" Then
-            userVerName = "The file choosen is not a SmartSiren Platinum configuration"
+            userMsg = "The file choosen is not a SmartSiren Platinum configuration"
             Dim msgsStyle As MsgBoxStyle = MsgBoxStyle.Critical
             Dim msgsTitle As String = "Incorrect configuration format"
-            MsgBox(userVerName, msgsStyle, msgsTitle)
+            MsgBox(userMsg, msgsStyle, msgsTitle)
             Main.OpenFileDialog1.Filter = "SSC files (*.ssc)|*.ssc"
             Main.OpenFileDialog1.ShowDialog()
             Main.fileName = Main.OpenFileDialog1.FileName
@@ -272,9 +268,7 @@ Module XMLControl
                             ' ArrayPosition below. Matching is by name, so button order within the
                             ' first ArraySize children does not matter.
                             btnNode = "Button" & allData(ArrayPosition).PIDBtnNum 'SET btnNode EQUAL TO THE BUTTONS PID NUMBER
-                            Dim strCount As String
-                            strCount = xmlnode.ChildNodes(intCount - 1).LocalName 'READ XMLNODES CHILDNODE NAME AND ASSIGN TO strCount
-                            If btnNode = strCount Then 'IF CURRENT BUTTON COMPARE TO CHILD NODE NAME UNTIL MATCHED
+                            If btnNode = xmlnode.ChildNodes(intCount - 1).LocalName Then 'IF CURRENT BUTTON COMPARE TO CHILD NODE NAME UNTIL MATCHED
                                 'READ IN CHILDNODES VALUES FOR THE CORRESPONDING FUNCTION BUTTON(ORDER MATTERS) AND ASSIGN TO VARIABLEs
                                 allData(ArrayPosition).MIDhd = xmlnode.ChildNodes(intCount - 1).ChildNodes(0).FirstChild.InnerText
                                 ' The stored PIDBtn (child 1) is not read; the button number is
@@ -298,10 +292,10 @@ Module XMLControl
                                 allData(ArrayPosition).Reserve3 = xmlnode.ChildNodes(intCount - 1).ChildNodes(7).FirstChild.InnerText
 
                                 Dim funcNode As String
-                                ' uuuCount advances only on a name match, so strData is filled
+                                ' funcCount advances only on a name match, so strData is filled
                                 ' from index 0 without gaps even when some Func positions are
                                 ' skipped.
-                                Dim uuuCount As Integer = 0
+                                Dim funcCount As Integer = 0
 
                                 ' Count button data and assign
                                 For b = 1 To xmlnode.FirstChild.LastChild.ChildNodes.Count 'COUNT NUMBER OF FUNCTIONS PER BUTTON, 20 PER BUTTON. 
@@ -320,21 +314,17 @@ Module XMLControl
 
                                         ' compare file button name
                                         'intCount - 1 points to children within .ssc file
-                                        mVer = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functMID = mVer
+                                        allData(ArrayPosition).strData(funcCount).functMID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
 
 
-                                        mPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functPID = mPID
+                                        allData(ArrayPosition).strData(funcCount).functPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
 
-                                        mData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functData = mData
+                                        allData(ArrayPosition).strData(funcCount).functData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
 
 
-                                        mCheckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
-                                        allData(ArrayPosition).strData(uuuCount).functckSum = mCheckSum
+                                        allData(ArrayPosition).strData(funcCount).functckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
 
-                                        uuuCount = uuuCount + 1
+                                        funcCount = funcCount + 1
                                     End If
                                 Next
 
@@ -348,12 +338,12 @@ Module XMLControl
                         ' is Nothing or a child index past the end. Fields already assigned for
                         ' earlier buttons stay set.
                         Trace.TraceError(ex.ToString)
-                        userVerName = "Your configuration file is corrupt, Please load default configuration"
+                        userMsg = "Your configuration file is corrupt, Please load default configuration"
                         Dim msgsStyle As MsgBoxStyle = MsgBoxStyle.Critical
                         Dim msgsTitle As String = "Incorrect Configuration Format"
                         ' A Critical box has only an OK button, so this always exits, skipping the
                         ' button labels and the ArrayPosition reset.
-                        If (MsgBox(userVerName, msgsStyle, msgsTitle) = MsgBoxResult.Ok) Then
+                        If (MsgBox(userMsg, msgsStyle, msgsTitle) = MsgBoxResult.Ok) Then
                             Exit Sub
                         End If
                     End Try
