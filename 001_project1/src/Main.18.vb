@@ -675,8 +675,7 @@ Partial Public Class Main
             alertFlag = "LightBar Pattern"
             cmbPatternLB.ForeColor = Color.Red
         End If
-        Dim pp As Integer = position
-        Message = String.Format("You have {0}: {1} selected not available in {2} ", alertFlag, pp, LightBarType)
+        Message = String.Format("You have {0}: {1} selected not available in {2} ", alertFlag, position, LightBarType)
         If (alertFlag <> "") Then
             rc = MsgBox(Message, ms, myTitle)
         End If
