@@ -640,10 +640,7 @@ Partial Public Class Main
 
         SMchildData = "Split Left"
         If cbSplitLeft.CheckState = CheckState.Checked Then
-            ' chk is declared As Object, so chk.Nodes.Count is bound late under Option Strict Off.
-            ' A misspelled member fails only at run time.
-            Dim chk As Object = BtnCfgView.Nodes(CBSignalMaster)
-            smIndex = chk.Nodes.Count
+            smIndex = BtnCfgView.Nodes(CBSignalMaster).Nodes.Count
             ' Nodes(0) needs at least one child under the signal master node; with none, the
             ' indexer throws before the count test is reached. smIndex holds that child count.
             SMParent = BtnCfgView.Nodes(CBSignalMaster).Nodes(0).Text
@@ -668,8 +665,7 @@ Partial Public Class Main
 
         SMchildData = "Split Right"
         If cbSplitRight.CheckState = CheckState.Checked Then
-            Dim chk As Object = BtnCfgView.Nodes(CBSignalMaster)
-            smIndex = chk.Nodes.Count
+            smIndex = BtnCfgView.Nodes(CBSignalMaster).Nodes.Count
             SMParent = BtnCfgView.Nodes(CBSignalMaster).Nodes(0).Text
             If smIndex = 1 Then
                 FunctArrayIndex(CBSignalMaster, SMParent, SMchildData)
@@ -694,10 +690,7 @@ Partial Public Class Main
     Private Sub cbRFast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbRFast.Click
 
         If cbRFast.CheckState = CheckState.Checked Then
-            Dim chk As Object = BtnCfgView.Nodes(CBSignalMaster)
-            ' The lower-case count resolves the same as Count, because late-bound member names are
-            ' matched without regard to case.
-            smIndex = chk.Nodes.count
+            smIndex = BtnCfgView.Nodes(CBSignalMaster).Nodes.Count
             SMParent = BtnCfgView.Nodes(CBSignalMaster).Nodes(0).Text
             If smIndex = 1 Then 'signal master will only allow one fast or low power selection. it cannot be a combination of the two.
                 FunctArrayIndex(CBSignalMaster, SMParent, "Fast")
@@ -728,8 +721,7 @@ Partial Public Class Main
 
         If cbRLowPower.CheckState = CheckState.Checked Then
 
-            Dim chk As Object = BtnCfgView.Nodes(CBSignalMaster)
-            smIndex = chk.Nodes.Count
+            smIndex = BtnCfgView.Nodes(CBSignalMaster).Nodes.Count
             SMParent = BtnCfgView.Nodes(CBSignalMaster).Nodes(0).Text
             If smIndex = 1 Then 'signal master will only allow one fast or low power selection. it cannot be a combination of the two.
                 FunctArrayIndex(CBSignalMaster, SMParent, "Low Power")
