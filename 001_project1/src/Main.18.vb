@@ -137,7 +137,6 @@ Partial Public Class Main
         ' Nothing in this loop lowers ProgressTimer, so it only ends when code run during DoEvents
         ' brings it to 0 or below. Send_FileName always waits for that.
         While ProgressTimer > 0
-            Dim i As Integer = ProgressTimer
             Application.DoEvents()
         End While
         TCPFunction("Send_FileName")
@@ -295,7 +294,6 @@ Partial Public Class Main
         RelayNodeTree(strgString, "", "", "")
         RelayNodeTree("", " ", "", "")
         If rbSSP2000SteadyOn.Checked = True Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000SteadyOn.Checked = True
@@ -327,7 +325,6 @@ Partial Public Class Main
         End If
         RelayNodeTree(strgString, "", "", "")
         If rbSSP2000_75FPM.Checked = True Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000_75FPM.Checked = True
@@ -356,7 +353,6 @@ Partial Public Class Main
         End If
         RelayNodeTree(strgString, "", "", "")
         If rbSSP2000_90FPM.Checked = True Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000_90FPM.Checked = True
@@ -385,7 +381,6 @@ Partial Public Class Main
         End If
         RelayNodeTree(strgString, "", "", "")
         If rbSSP2000_120FPM.Checked = True Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000_120FPM.Checked = True
@@ -414,7 +409,6 @@ Partial Public Class Main
         End If
         RelayNodeTree(strgString, "", "", "")
         If rbSSP2000_200FPM.Checked = True Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000_200FPM.Checked = True
@@ -443,7 +437,6 @@ Partial Public Class Main
         End If
         RelayNodeTree(strgString, "", "", "")
         If rbSSP2000_300FPM.Checked = True Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000_300FPM.Checked = True
@@ -465,7 +458,6 @@ Partial Public Class Main
         End If
         RelayNodeTree("", "", strgString, "")
         If rbSSP2000ActiveHi.Checked Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000ActiveHi.Checked = True
@@ -486,7 +478,6 @@ Partial Public Class Main
         End If
         RelayNodeTree("", "", strgString, "")
         If rbSSP2000ActiveLo.Checked Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000ActiveLo.Checked = True
@@ -506,7 +497,6 @@ Partial Public Class Main
         End If
         RelayNodeTree("", strgString, "", "")
         If rbSSP2000PhaseA.Checked Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000PhaseA.Checked = True
@@ -527,7 +517,6 @@ Partial Public Class Main
         End If
         RelayNodeTree("", strgString, "", "")
         If rbSSP2000PhaseB.Checked Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000PhaseB.Checked = True
@@ -547,7 +536,6 @@ Partial Public Class Main
         End If
         RelayNodeTree("", "", "", strgString)
         If rbSSP2000Inverse.Checked Then
-            Dim nodeColor As Object = BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1)
             BtnCfgView.Nodes.Item(CBRelay).Nodes.Item(RelayPos - 1).Nodes.Add(strgString)
             BtnCfgView.ExpandAll()
             rbSSP2000Inverse.Checked = True
