@@ -665,7 +665,6 @@ Partial Public Class Main
 
     Private Sub rbSSP2KOpenOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
         rbSSP2KOpenOff.Click
-        Dim strDescription As Object
         Dim OpenOff As String
         ' Only a click that leaves the button checked changes anything.
         If rbSSP2KOpenOff.Checked = False Then
@@ -688,7 +687,6 @@ Partial Public Class Main
         If rbSSP2KOpenOff.Checked = True Then
             ' RelayPos is 1-based and tree nodes are 0-based. For example, RelayPos 3 is node 2
             ' under the relay branch.
-            strDescription = BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1)
             BtnCfgView.Nodes(CBRelay).Nodes(RelayPos - 1).Nodes.Add(OpenOff)
             BtnCfgView.ExpandAll()
             rbSSP2KOpenOff.Checked = True
