@@ -455,7 +455,7 @@ Partial Public Class Main
                 End Try
                 If childData = node.Text Then
                     i = node.Index
-                    Dim str As Object = BtnCfgView.Nodes(parentData).Nodes(i).Nodes.Add(childData2)
+                    BtnCfgView.Nodes(parentData).Nodes(i).Nodes.Add(childData2)
                     BtnCfgView.ExpandAll()
                     Exit Sub
                 End If
@@ -530,7 +530,6 @@ Partial Public Class Main
                     End If
 
                     If Not BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc) Is Nothing Then
-                        Dim d1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc)
                         funcPosition = funcPosition + 1
                     End If
                 Next tc
