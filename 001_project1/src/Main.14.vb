@@ -438,13 +438,13 @@ Partial Public Class Main
             Exit Sub
         End If
 
-        Dim dhd As Object
+        Dim subNode As Object
         If childData2 <> "" Then
-            dhd = New System.Windows.Forms.TreeNode(childData2)
+            subNode = New System.Windows.Forms.TreeNode(childData2)
             overLoadBTN = False
-            ' dhd is a new node with no children, so temp is always 0 and every child of the parent
+            ' subNode is a new node with no children, so temp is always 0 and every child of the parent
             ' is compared.
-            Dim temp As Object = dhd.Nodes.Count
+            Dim temp As Object = subNode.Nodes.Count
             'search 
             Dim i As Integer
             For i = 0 To temp + BtnCfgView.Nodes(parentData).Nodes.Count - 1
