@@ -438,13 +438,13 @@ Partial Public Class Main
             Exit Sub
         End If
 
-        Dim dhd As Object
+        Dim subNode As Object
         If childData2 <> "" Then
-            dhd = New System.Windows.Forms.TreeNode(childData2)
+            subNode = New System.Windows.Forms.TreeNode(childData2)
             overLoadBTN = False
-            ' dhd is a new node with no children, so temp is always 0 and every child of the parent
+            ' subNode is a new node with no children, so temp is always 0 and every child of the parent
             ' is compared.
-            Dim temp As Object = dhd.Nodes.Count
+            Dim temp As Object = subNode.Nodes.Count
             'search 
             Dim i As Integer
             For i = 0 To temp + BtnCfgView.Nodes(parentData).Nodes.Count - 1
@@ -455,7 +455,7 @@ Partial Public Class Main
                 End Try
                 If childData = node.Text Then
                     i = node.Index
-                    Dim str As Object = BtnCfgView.Nodes(parentData).Nodes(i).Nodes.Add(childData2)
+                    BtnCfgView.Nodes(parentData).Nodes(i).Nodes.Add(childData2)
                     BtnCfgView.ExpandAll()
                     Exit Sub
                 End If
@@ -530,7 +530,6 @@ Partial Public Class Main
                     End If
 
                     If Not BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc) Is Nothing Then
-                        Dim d1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc)
                         funcPosition = funcPosition + 1
                     End If
                 Next tc
