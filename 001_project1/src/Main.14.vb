@@ -511,15 +511,15 @@ Partial Public Class Main
                 End If
                 'upper chile
                 Dim c1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt)
-                childsRTIValue = c1.Nodes.Count
+                grandchildCount = c1.Nodes.Count
 
                 'inner Child
                 Dim tc As Integer
-                For tc = 0 To childsRTIValue - 1
+                For tc = 0 To grandchildCount - 1
                     If c1.Nodes.Count < 1 Then
                         Exit For
                     End If
-                    If childsRTIValue = 0 Then
+                    If grandchildCount = 0 Then
                         Exit For
                     End If
                     If parentNode = CBRelay Then
@@ -573,22 +573,22 @@ Partial Public Class Main
                         xx1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt)
                         FunctionLookUp(xx1.Text)
                         Dim c1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt)
-                        childsRTValue = c1.Nodes.Count 'check number of branches
+                        grandchildrenLeft = c1.Nodes.Count 'check number of branches
                         Dim tc As Integer
-                        ' Same countdown pattern. With 3 grandchildren, childsRTValue falls 3, 2,
+                        ' Same countdown pattern. With 3 grandchildren, grandchildrenLeft falls 3, 2,
                         ' 1, and the test at 0 stops the loop before tc reaches the bound of 3.
-                        For tc = 0 To childsRTValue
+                        For tc = 0 To grandchildrenLeft
                             If c1.Nodes.Count < 1 Then
                                 Exit For
                             End If
-                            If childsRTValue = 0 Then
+                            If grandchildrenLeft = 0 Then
                                 Exit For
                             End If
                             If Not BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc) Is Nothing Then
                                 Dim d1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc)
                                 FunctionLookUp(d1.Text)
                             End If
-                            childsRTValue = childsRTValue - 1
+                            grandchildrenLeft = grandchildrenLeft - 1
                         Next tc
 
                         If parentNode = CBRelay Then
@@ -615,14 +615,14 @@ Partial Public Class Main
                         End If
                         'upper chile
                         Dim c1 = BtnCfgView.Nodes(parentNode).Nodes.Item(tt)
-                        childsRTIValue = c1.Nodes.Count 'check number of branches
+                        grandchildCount = c1.Nodes.Count 'check number of branches
                         'inner Child
                         Dim tc As Integer
-                        For tc = 0 To childsRTIValue - 1
+                        For tc = 0 To grandchildCount - 1
                             If c1.Nodes.Count < 1 Then
                                 Exit For
                             End If
-                            If childsRTIValue = 0 Then
+                            If grandchildCount = 0 Then
                                 Exit For
                             End If
                             If Not BtnCfgView.Nodes(parentNode).Nodes.Item(tt).Nodes.Item(tc) Is Nothing Then

@@ -66,8 +66,8 @@ Partial Public Class Main
   Public specFPosition As Integer         'position for each of the SpectraLux rear ILS functions
   Public specRPosition As Integer         'position for each of the SpectraLux rear ILS functions
   Public pidData As Integer               'parent id data
-  Public childsRTValue As Integer         'The RTF radio Button value
-  Public childsRTIValue As Integer        'The Inverse of the TRF value
+  Public grandchildrenLeft As Integer     'Grandchildren still to search under the current child (SearchTree)
+  Public grandchildCount As Integer       'Child count of the current child, the bound of the inner loops
   Public relayPIDFlag As Integer          'Relay MIDI flag to assign
   Public relayChildArray As Integer       'Relay data flag of the byte array
   Public relayFuncFlag As Integer         'Relay Function data flag position
