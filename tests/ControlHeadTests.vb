@@ -48,12 +48,12 @@ Public Class ControlHeadTests
             allData(n).Reserve1 = Value(n, 5)
             allData(n).Reserve2 = Value(n, 6)
             allData(n).Reserve3 = Value(n, 7)
-            ReDim allData(n).strData(20)
+            ReDim allData(n).funcData(20)
             For i As Integer = 0 To 19
-                allData(n).strData(i).functMID = Value(n, 8 + 4 * i)
-                allData(n).strData(i).functPID = Value(n, 9 + 4 * i)
-                allData(n).strData(i).functData = Value(n, 10 + 4 * i)
-                allData(n).strData(i).functckSum = Value(n, 11 + 4 * i)
+                allData(n).funcData(i).functMID = Value(n, 8 + 4 * i)
+                allData(n).funcData(i).functPID = Value(n, 9 + 4 * i)
+                allData(n).funcData(i).functData = Value(n, 10 + 4 * i)
+                allData(n).funcData(i).functckSum = Value(n, 11 + 4 * i)
             Next
         Next
         form.displayName = "Patrol_SSP3000.ssc"
@@ -81,10 +81,10 @@ Public Class ControlHeadTests
             Dim b As ButtonData = allData(n)
             Assert.Equal({Value(n, 0), Value(n, 1), Value(n, 2), Value(n, 3), Value(n, 5), Value(n, 6), Value(n, 7)},
                          {b.MIDhd, b.PIDBtnNum, b.CTRLBtn, b.TMRBtn, b.Reserve1, b.Reserve2, b.Reserve3})
-            Assert.Equal(0, (b.CHKSum + b.strData.Take(20).Sum(Function(f) f.functckSum)) Mod 256)
+            Assert.Equal(0, (b.CHKSum + b.funcData.Take(20).Sum(Function(f) f.functckSum)) Mod 256)
             For i As Integer = 0 To 19
                 Assert.Equal({Value(n, 8 + 4 * i), Value(n, 9 + 4 * i), Value(n, 10 + 4 * i), Value(n, 11 + 4 * i)},
-                             {b.strData(i).functMID, b.strData(i).functPID, b.strData(i).functData, CByte(b.strData(i).functckSum)})
+                             {b.funcData(i).functMID, b.funcData(i).functPID, b.funcData(i).functData, CByte(b.funcData(i).functckSum)})
             Next
         Next
         Assert.Equal("Patrol_SSP3000.ssc", form.displayName)
@@ -112,12 +112,12 @@ Public Class ControlHeadTests
             form.TestControlHeadConfigurationToolStripMenuItem.PerformClick()
             form.btnEndTesting.PerformClick()
             ClickOn(form.btnRelay1)
-            Assert.Equal(CByte(&H20), allData(5).strData(0).functData)
+            Assert.Equal(CByte(&H20), allData(5).funcData(0).functData)
             allData(5) = New ButtonData()
             TCPFunction("Receive_TCP")
             form.Close()
         End Using
-        Assert.Equal({CByte(115), CByte(112), CByte(&H20)}, {allData(5).strData(0).functMID, allData(5).strData(0).functPID, allData(5).strData(0).functData})
+        Assert.Equal({CByte(115), CByte(112), CByte(&H20)}, {allData(5).funcData(0).functMID, allData(5).funcData(0).functPID, allData(5).funcData(0).functData})
     End Sub
 
     ' End Testing from the signal master's view, which hides the button controls, shows them again for the

@@ -49,7 +49,7 @@ Public Class DataTreeTests
     End Function
 
     Private Shared Function Record(button As Integer, slot As Integer) As Integer()
-        With allData(button).strData(slot)
+        With allData(button).funcData(slot)
             Return {.functMID, .functPID, .functData}
         End With
     End Function
@@ -83,7 +83,7 @@ Public Class DataTreeTests
         Assert.Equal(16, CInt(allData(4).CTRLBtn))
         Assert.Equal(2, allData(4).TMRBtn And 7)
         ' CHKSum makes the checksums of slots 0 to 19 total 0 mod 256.
-        Assert.Equal(0, (allData(4).CHKSum + allData(4).strData.Take(20).Sum(Function(f) f.functckSum)) Mod 256)
+        Assert.Equal(0, (allData(4).CHKSum + allData(4).funcData.Take(20).Sum(Function(f) f.functckSum)) Mod 256)
 
         Click(F.btnRelay1)
         Assert.Equal(before, Texts())
@@ -117,7 +117,7 @@ Public Class DataTreeTests
         F.Close()
         project1.My.MyProject.Forms.Main = Nothing
         F.Show()
-        Assert.Equal(255, CInt(allData(6).strData(0).functMID))
+        Assert.Equal(255, CInt(allData(6).funcData(0).functMID))
         F.fileName = file
         F.openFlag = True
         F.saveData()
@@ -143,7 +143,7 @@ Public Class DataTreeTests
         Assert.Equal({113, &H10, 0}, Record(27, 0))
         Assert.Equal({114, &H42, 1}, Record(3, 1))
         Assert.Equal({114, &H42, 0}, Record(27, 1))
-        Assert.Equal(255, CInt(allData(3).strData(10).functMID))
+        Assert.Equal(255, CInt(allData(3).funcData(10).functMID))
 
         Click(F.cb_Manual)
         Click(F.cbUnitrolSweep)
@@ -205,11 +205,11 @@ Public Class DataTreeTests
     ' the standby code) do not.
     <Fact>
     Public Sub SlideSwitch3sTonesCountAndItsOffRecordsDoNot()
-        allData(3).strData(12).functMID = 115
-        allData(3).strData(12).functPID = 112
-        allData(3).strData(12).functData = &H40
-        allData(27).strData(12) = allData(3).strData(12)
-        allData(27).strData(12).functData = 1
+        allData(3).funcData(12).functMID = 115
+        allData(3).funcData(12).functPID = 112
+        allData(3).funcData(12).functData = &H40
+        allData(27).funcData(12) = allData(3).funcData(12)
+        allData(27).funcData(12).functData = 1
         DataTree.LoadSirenState()
         Assert.True(F.exclusiveWail)
         Assert.False(F.exclusiveStandBy)

@@ -22,26 +22,26 @@ Partial Module DataControl
                 Main.relayPIDFlag = 3
                 ' For these MID/PID pairs the record is done in fewer calls, and the mode call
                 ' itself adds the 2 that Active High would otherwise add.
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 124 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 124 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 1
                         dataOn = 2
                     End If
                 End If
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 128 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 112 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 113 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 114 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 115 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 116 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 117 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 128 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 112 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 113 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 114 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 115 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 116 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 117 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 1
                         dataOn = 2
                     End If
@@ -52,26 +52,26 @@ Partial Module DataControl
                 functPIDFlag = 16
                 ' Same shortening as for Steady On, with 2 calls in place of 4.
                 Main.relayPIDFlag = 4
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 124 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 124 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
                 End If
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 128 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 112 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 113 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 114 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 115 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 116 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 117 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 128 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 112 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 113 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 114 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 115 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 116 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 117 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
@@ -81,26 +81,26 @@ Partial Module DataControl
             Case "Flashing (90 FPM)"
                 functPIDFlag = 32
                 Main.relayPIDFlag = 4
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 124 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 124 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
                 End If
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 128 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 112 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 113 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 114 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 115 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 116 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 117 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 128 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 112 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 113 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 114 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 115 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 116 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 117 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
@@ -110,26 +110,26 @@ Partial Module DataControl
             Case "Flashing (120 FPM)"
                 functPIDFlag = 48
                 Main.relayPIDFlag = 4
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 124 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 124 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
                 End If
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 128 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 112 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 113 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 114 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 115 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 116 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 117 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 128 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 112 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 113 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 114 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 115 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 116 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 117 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
@@ -139,26 +139,26 @@ Partial Module DataControl
             Case "Flashing (200 FPM)"
                 functPIDFlag = 64
                 Main.relayPIDFlag = 4
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 124 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 124 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
                 End If
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 128 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 112 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 113 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 114 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 115 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 116 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 117 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 128 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 112 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 113 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 114 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 115 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 116 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 117 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
@@ -168,26 +168,26 @@ Partial Module DataControl
             Case "Flashing (300 FPM)"
                 functPIDFlag = 80
                 Main.relayPIDFlag = 4
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 124 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 124 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
                 End If
-                If allData(ArrayPosition).strData(Main.FunctPosition).functMID = 128 Then
-                    If allData(ArrayPosition).strData(Main.FunctPosition).functPID = 112 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 113 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 114 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 115 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 116 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 117 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 122 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 123 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 124 _
-                    Or allData(ArrayPosition).strData(Main.FunctPosition).functPID = 125 Then
+                If allData(ArrayPosition).funcData(Main.FunctPosition).functMID = 128 Then
+                    If allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 112 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 113 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 114 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 115 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 116 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 117 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 122 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 123 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 124 _
+                    Or allData(ArrayPosition).funcData(Main.FunctPosition).functPID = 125 Then
                         Main.relayPIDFlag = 2
                         dataOn = 2
                     End If
@@ -226,8 +226,8 @@ Partial Module DataControl
         If Main.relayPIDFunc <> Main.relayPIDFlag Then
             ' The record here stores one more than its companion at endArrayPosition; with the
             ' example total of 46 they hold 47 and 46.
-            allData(ArrayPosition).strData(Main.FunctPosition).functData = Main.pidData + 1
-            allData(endArrayPosition).strData(Main.FunctPosition + dataOffPos).functData = Main.pidData
+            allData(ArrayPosition).funcData(Main.FunctPosition).functData = Main.pidData + 1
+            allData(endArrayPosition).funcData(Main.FunctPosition + dataOffPos).functData = Main.pidData
             ' Checksums must follow the data writes, since both records' sums include functData.
             CalcCkSum(Main.FunctPosition)
             Main.relayPIDFunc += 1
@@ -318,8 +318,8 @@ Partial Module DataControl
         currentFlag = Main.relayPIDFunc
         Dim testFlag As Integer = Main.relayPIDFlag
         If Main.relayPIDFunc <> Main.relayPIDFlag Then
-            allData(ArrayPosition).strData(Main.FunctPosition).functData = Main.pidData + 1
-            allData(endArrayPosition).strData(Main.FunctPosition + dataOffPos).functData = Main.pidData
+            allData(ArrayPosition).funcData(Main.FunctPosition).functData = Main.pidData + 1
+            allData(endArrayPosition).funcData(Main.FunctPosition + dataOffPos).functData = Main.pidData
             CalcCkSum(Main.FunctPosition)
 
             Main.relayPIDFunc += 1
@@ -333,41 +333,41 @@ Partial Module DataControl
     ''' gives 225; 287 + 225 = 512.
     ''' </summary>
     Public Sub CalcCkSum(ByVal positionCK As Integer)
-        Dim Data0 As Integer = allData(ArrayPosition).strData(positionCK).functMID
-        Dim Data1 As Integer = allData(ArrayPosition).strData(positionCK).functPID
-        Dim Data2 As Integer = allData(ArrayPosition).strData(positionCK).functData
+        Dim Data0 As Integer = allData(ArrayPosition).funcData(positionCK).functMID
+        Dim Data1 As Integer = allData(ArrayPosition).funcData(positionCK).functPID
+        Dim Data2 As Integer = allData(ArrayPosition).funcData(positionCK).functData
         ' Xor 255 flips only the low byte and the And 255 drops the higher bits, so sums above 255
         ' still give the right byte.
-        allData(ArrayPosition).strData(positionCK).functckSum = (((Data0 + Data1 + Data2) Xor 255) + 1) And 255
+        allData(ArrayPosition).funcData(positionCK).functckSum = (((Data0 + Data1 + Data2) Xor 255) + 1) And 255
 
-        Data0 = allData(endArrayPosition).strData(positionCK + dataOffPos).functMID
-        Data1 = allData(endArrayPosition).strData(positionCK + dataOffPos).functPID
-        Data2 = allData(endArrayPosition).strData(positionCK + dataOffPos).functData
-        allData(endArrayPosition).strData(positionCK + dataOffPos).functckSum = (((Data0 + Data1 + Data2) Xor 255) + 1) And 255
+        Data0 = allData(endArrayPosition).funcData(positionCK + dataOffPos).functMID
+        Data1 = allData(endArrayPosition).funcData(positionCK + dataOffPos).functPID
+        Data2 = allData(endArrayPosition).funcData(positionCK + dataOffPos).functData
+        allData(endArrayPosition).funcData(positionCK + dataOffPos).functckSum = (((Data0 + Data1 + Data2) Xor 255) + 1) And 255
     End Sub
     ''' <summary>
     ''' Here positions are absolute indexes into the endArrayPosition set; dataOffPos is not added
     ''' as it is in CalcCkSum.
     ''' </summary>
     Public Sub StepCalcCkSum(ByVal positionCK As Integer, ByVal positionMomenOffBK As Integer, ByVal positionOffCK As Integer)
-        Dim Data0 As Integer = allData(ArrayPosition).strData(positionCK).functMID
-        Dim Data1 As Integer = allData(ArrayPosition).strData(positionCK).functPID
-        Dim Data2 As Integer = allData(ArrayPosition).strData(positionCK).functData
+        Dim Data0 As Integer = allData(ArrayPosition).funcData(positionCK).functMID
+        Dim Data1 As Integer = allData(ArrayPosition).funcData(positionCK).functPID
+        Dim Data2 As Integer = allData(ArrayPosition).funcData(positionCK).functData
         Dim test As Integer = Data0 + Data1 + Data2
-        allData(ArrayPosition).strData(positionCK).functckSum = ((test Xor 255) + 1) And 255
+        allData(ArrayPosition).funcData(positionCK).functckSum = ((test Xor 255) + 1) And 255
         ' 99 means there is no middle record to checksum.
         If positionMomenOffBK <> 99 Then
-            Data0 = allData(endArrayPosition).strData(positionMomenOffBK).functMID
-            Data1 = allData(endArrayPosition).strData(positionMomenOffBK).functPID
-            Data2 = allData(endArrayPosition).strData(positionMomenOffBK).functData
+            Data0 = allData(endArrayPosition).funcData(positionMomenOffBK).functMID
+            Data1 = allData(endArrayPosition).funcData(positionMomenOffBK).functPID
+            Data2 = allData(endArrayPosition).funcData(positionMomenOffBK).functData
             test = Data0 + Data1 + Data2
-            allData(endArrayPosition).strData(positionMomenOffBK).functckSum = ((test Xor 255) + 1) And 255
+            allData(endArrayPosition).funcData(positionMomenOffBK).functckSum = ((test Xor 255) + 1) And 255
         End If
-        Data0 = allData(endArrayPosition).strData(positionOffCK).functMID
-        Data1 = allData(endArrayPosition).strData(positionOffCK).functPID
-        Data2 = allData(endArrayPosition).strData(positionOffCK).functData
+        Data0 = allData(endArrayPosition).funcData(positionOffCK).functMID
+        Data1 = allData(endArrayPosition).funcData(positionOffCK).functPID
+        Data2 = allData(endArrayPosition).funcData(positionOffCK).functData
         test = Data0 + Data1 + Data2
-        allData(endArrayPosition).strData(positionOffCK).functckSum = ((test Xor 255) + 1) And 255
+        allData(endArrayPosition).funcData(positionOffCK).functckSum = ((test Xor 255) + 1) And 255
     End Sub
     ''' <summary>
     ''' Positions 0 to 19, the ones saved and sent, are summed. CHKSum makes those twenty
@@ -377,7 +377,7 @@ Partial Module DataControl
         Dim temp As Integer = 0
         Dim pos As Integer
         For pos = 0 To 19
-            temp += allData(ArrayPosition).strData(pos).functckSum
+            temp += allData(ArrayPosition).funcData(pos).functckSum
         Next
         allData(ArrayPosition).CHKSum = ((temp Xor 255) + 1) And 255
     End Sub
@@ -397,7 +397,7 @@ Partial Module DataControl
         End If
 
 Start:
-        If tempFunct = allData(ArrayPosition).strData(tempPos).functMID Then
+        If tempFunct = allData(ArrayPosition).funcData(tempPos).functMID Then
             dataPosition = tempPos
             Exit Sub
         Else
@@ -420,16 +420,16 @@ Start:
         Dim pos As Integer
         If Not Main.startupFlag Then
             For pos = 0 To 20
-                allData(ArrayPosition).strData(pos).functMID = &HFF
-                allData(ArrayPosition).strData(pos).functPID = &HFF
-                allData(ArrayPosition).strData(pos).functData = &HFF
-                allData(ArrayPosition).strData(pos).functckSum = &HFF
+                allData(ArrayPosition).funcData(pos).functMID = &HFF
+                allData(ArrayPosition).funcData(pos).functPID = &HFF
+                allData(ArrayPosition).funcData(pos).functData = &HFF
+                allData(ArrayPosition).funcData(pos).functckSum = &HFF
                 ' With ArrayPosition 3, the same slots of record set 27 are cleared as well.
                 If ArrayPosition = 3 Then
-                    allData(27).strData(pos).functMID = &HFF
-                    allData(27).strData(pos).functPID = &HFF
-                    allData(27).strData(pos).functData = &HFF
-                    allData(27).strData(pos).functckSum = &HFF
+                    allData(27).funcData(pos).functMID = &HFF
+                    allData(27).funcData(pos).functPID = &HFF
+                    allData(27).funcData(pos).functData = &HFF
+                    allData(27).funcData(pos).functckSum = &HFF
                 End If
             Next
             Main.pidData = 0

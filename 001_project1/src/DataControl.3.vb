@@ -5,7 +5,7 @@ Partial Module DataControl
         'clear allData
         For j = 1 To ArraySize
             ' ReDim drops previous entries; indexes run 0 to ArraySize.
-            ReDim allData(j).strData(ArraySize)
+            ReDim allData(j).funcData(ArraySize)
             'clear data array
             allData(j).MIDhd = &HFF
             allData(j).PIDBtnNum = ArrayPosition
@@ -22,10 +22,10 @@ Partial Module DataControl
             ' Fills entries 0 through 20, so ArraySize must be at least 20.
             Do
 
-                allData(j).strData(Main.FunctPosition).functMID = &HFF
-                allData(j).strData(Main.FunctPosition).functPID = &HFF
-                allData(j).strData(Main.FunctPosition).functData = &HFF
-                allData(j).strData(Main.FunctPosition).functckSum = &HFF
+                allData(j).funcData(Main.FunctPosition).functMID = &HFF
+                allData(j).funcData(Main.FunctPosition).functPID = &HFF
+                allData(j).funcData(Main.FunctPosition).functData = &HFF
+                allData(j).funcData(Main.FunctPosition).functckSum = &HFF
                 Main.FunctPosition = Main.FunctPosition + 1
             Loop While (Main.FunctPosition <= 20)
 

@@ -300,9 +300,9 @@ Partial Module DataControl
     End Function
 
     Private Sub SetRecord(ByVal arrayPos As Integer, ByVal pos As Integer, ByVal mid As Integer, ByVal pid As Integer, ByVal data As Integer)
-        allData(arrayPos).strData(pos).functMID = mid
-        allData(arrayPos).strData(pos).functPID = pid
-        allData(arrayPos).strData(pos).functData = data
+        allData(arrayPos).funcData(pos).functMID = mid
+        allData(arrayPos).funcData(pos).functPID = pid
+        allData(arrayPos).funcData(pos).functData = data
     End Sub
 
     ''' <summary>
@@ -336,7 +336,7 @@ Partial Module DataControl
             Dim steps() As ComboBox = {Main.cbSigStep1, Main.cbSigStep2, Main.cbSigStep3, Main.cbSigStep4}
             Dim stepPos() As Integer = {Main.sigStepPosition1, Main.sigStepPosition2, Main.sigStepPosition3, Main.sigStepPosition4}
             For k As Integer = 0 To 3
-                If steps(k).SelectedIndex > 0 AndAlso steps(k).SelectedItem = functText AndAlso allData(ArrayPosition).strData(stepPos(k)).functMID = &HFF Then
+                If steps(k).SelectedIndex > 0 AndAlso steps(k).SelectedItem = functText AndAlso allData(ArrayPosition).funcData(stepPos(k)).functMID = &HFF Then
                     SetRecord(ArrayPosition, stepPos(k), 116, 80, steps(k).SelectedIndex + 3)
                     SetRecord(endArrayPosition, stepPos(k) + 1, 116, 80, 0)
                     StepCalcCkSum(stepPos(k), 99, stepPos(k) + 1)

@@ -33,7 +33,7 @@ Partial Module DataTree
         Next
         ' The on records: slots 0-9, 0-19 for slide switch 3. The warning button's steps follow.
         For pos As Integer = 0 To If(ArrayPosition = 3, 19, 9)
-            With btn.strData(pos)
+            With btn.funcData(pos)
                 If .functMID <> &HFF And Not (btn.PIDBtnNum = 18 And .functMID = 116 And .functPID = 80) Then LoadCode(.functMID, .functPID, .functData)
             End With
         Next
@@ -41,7 +41,7 @@ Partial Module DataTree
             Dim steps() As ComboBox = {Main.cbSigStep1, Main.cbSigStep2, Main.cbSigStep3, Main.cbSigStep4}
             Dim stepPos() As Integer = {Main.sigStepPosition1, Main.sigStepPosition2, Main.sigStepPosition3, Main.sigStepPosition4}
             For k As Integer = 0 To 3
-                With btn.strData(stepPos(k))
+                With btn.funcData(stepPos(k))
                     If .functMID = 116 And .functPID = 80 Then Pick(steps(k), .functData - 3)
                 End With
             Next

@@ -60,87 +60,87 @@ Partial Module DataTree
                 ' and air horn is 4 or 5. For example, MID 115, PID 112, data 66 sets
                 ' exclusiveWail. No two conditions can match the same slot, so reordering the
                 ' branches does not change the result.
-                If (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 64) Then
+                If (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 64) Then
                     '*****************************
                     'WAIL
                     '*****************************
                     Main.exclusiveWail = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 66) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 66) Then
                     '*****************************
                     'WAIL
                     '*****************************
                     Main.exclusiveWail = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 32) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 32) Then
                     '*****************************
                     'YELP
                     '*****************************
                     Main.exclusiveYelp = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 34) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 34) Then
                     '*****************************
                     'YELP
                     '*****************************
                     Main.exclusiveYelp = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 128) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 128) Then
                     '*****************************
                     'PRIORITY'
                     '*****************************
                     Main.exclusivePriority = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 2) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 2) Then
                     '*****************************
                     'MAN/KYPS
                     '*****************************
                     Main.exclusiveMan = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 4) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 4) Then
                     '*****************************
                     'AIRHORN
                     '*****************************
                     Main.exclusiveAirHorn = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 16) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 16) Then
                     '*****************************
                     'HiLow
                     '*****************************
                     Main.exclusiveHiLow = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 17) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 17) Then
                     '*****************************
                     'U-HiLow
                     '*****************************
                     Main.exclusiveUHiLow = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 18) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 18) Then
                     '*****************************
                     'UU-HiLow
                     '*****************************
                     Main.exclusiveUUHiLow = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 19) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 19) Then
                     '*****************************
                     '*Hetro
                     '*****************************
                     Main.exclusiveHetro = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 114 And allData(i).strData(j).functData = 1) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 114 And allData(i).funcData(j).functData = 1) Then
                     '*****************************
                     '*Radio
                     '*****************************
                     Main.exclusiveRadio = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 124 And allData(i).strData(j).functData = 1) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 124 And allData(i).funcData(j).functData = 1) Then
                     '*****************************
                     '*Cycle Lights
                     '*****************************
                     Main.exclusiveCycle = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 1) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 1) Then
                     '*****************************
                     '*Stand-By
                     '*****************************
                     Main.exclusiveStandBy = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 125 And allData(i).strData(j).functData = 1) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 125 And allData(i).funcData(j).functData = 1) Then
                     '*****************************
                     '*Brake Lights
                     '*****************************
                     Main.exclusiveBrake = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 21) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 21) Then
                     '*****************************
                     '*FUT
                     '*****************************
                     Main.exclusiveFut = True
-                ElseIf (allData(i).strData(j).functMID = 115 And allData(i).strData(j).functPID = 112 And allData(i).strData(j).functData = 5) Then
+                ElseIf (allData(i).funcData(j).functMID = 115 And allData(i).funcData(j).functPID = 112 And allData(i).funcData(j).functData = 5) Then
                     '*****************************
                     '*Air-Horn
                     '*****************************

@@ -386,7 +386,7 @@ Partial Public Class Main
         ArrayPosition = 1
         While ArrayPosition <= ArraySize
             ' Initialize Data
-            allData(ArrayPosition).strData = New FunctionData(20) {}
+            allData(ArrayPosition).funcData = New FunctionData(20) {}
             allData(ArrayPosition).MIDhd = 255
             allData(ArrayPosition).PIDBtnNum = ArrayPosition
             allData(ArrayPosition).CTRLBtn = 255
@@ -397,10 +397,10 @@ Partial Public Class Main
             allData(ArrayPosition).Reserve3 = 255
             FunctPosition = 0
             While FunctPosition <= 20
-                allData(ArrayPosition).strData(FunctPosition).functMID = 255
-                allData(ArrayPosition).strData(FunctPosition).functPID = 255
-                allData(ArrayPosition).strData(FunctPosition).functData = 255
-                allData(ArrayPosition).strData(FunctPosition).functckSum = 255
+                allData(ArrayPosition).funcData(FunctPosition).functMID = 255
+                allData(ArrayPosition).funcData(FunctPosition).functPID = 255
+                allData(ArrayPosition).funcData(FunctPosition).functData = 255
+                allData(ArrayPosition).funcData(FunctPosition).functckSum = 255
                 FunctPosition = FunctPosition + 1
             End While
             ArrayPosition = ArrayPosition + 1

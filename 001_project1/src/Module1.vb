@@ -18,7 +18,7 @@ Module Module1
         ''' <summary>
         ''' This array is Nothing until it is sized with ReDim.
         ''' </summary>
-        Dim strData() As FunctionData
+        Dim funcData() As FunctionData
 
     End Structure
 

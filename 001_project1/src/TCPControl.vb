@@ -129,7 +129,7 @@ Module TCPControl
                     ' in one Write. Receive_TCP reads back the same layout.
                     tcpMessage = tcpMessage & Chr(allData(n).MIDhd) & Chr(allData(n).PIDBtnNum) & Chr(allData(n).CTRLBtn) & Chr(allData(n).TMRBtn) & Chr(allData(n).CHKSum) & Chr(allData(n).Reserve1) & Chr(allData(n).Reserve2) & Chr(allData(n).Reserve3)
                     For i As Integer = 0 To 19
-                        tcpMessage = tcpMessage & Chr(allData(n).strData(i).functMID) & Chr(allData(n).strData(i).functPID) & Chr(allData(n).strData(i).functData) & Chr(allData(n).strData(i).functckSum)
+                        tcpMessage = tcpMessage & Chr(allData(n).funcData(i).functMID) & Chr(allData(n).funcData(i).functPID) & Chr(allData(n).funcData(i).functData) & Chr(allData(n).funcData(i).functckSum)
 
 
                     Next
@@ -516,7 +516,7 @@ Module TCPControl
                             For ArrayPosition = 1 To ArraySize
                                 ' This creates ArraySize + 1 function slots. Slots 0 to 19 are
                                 ' filled below, so ArraySize must be at least 19.
-                                ReDim allData(ArrayPosition).strData(ArraySize)
+                                ReDim allData(ArrayPosition).funcData(ArraySize)
                                 ' ReadByte waits for each byte, and this client has no
                                 ' ReceiveTimeout. The loop therefore depends on the device sending
                                 ' all ArraySize × 88 bytes.
@@ -534,10 +534,10 @@ Module TCPControl
                                 ' Main.FunctPosition is used as the loop counter and is reset to 0
                                 ' afterwards.
                                 For Main.FunctPosition = 0 To 19
-                                    allData(ArrayPosition).strData(Main.FunctPosition).functMID = tcpStream.ReadByte()
-                                    allData(ArrayPosition).strData(Main.FunctPosition).functPID = tcpStream.ReadByte()
-                                    allData(ArrayPosition).strData(Main.FunctPosition).functData = tcpStream.ReadByte()
-                                    allData(ArrayPosition).strData(Main.FunctPosition).functckSum = tcpStream.ReadByte()
+                                    allData(ArrayPosition).funcData(Main.FunctPosition).functMID = tcpStream.ReadByte()
+                                    allData(ArrayPosition).funcData(Main.FunctPosition).functPID = tcpStream.ReadByte()
+                                    allData(ArrayPosition).funcData(Main.FunctPosition).functData = tcpStream.ReadByte()
+                                    allData(ArrayPosition).funcData(Main.FunctPosition).functckSum = tcpStream.ReadByte()
 
 
                                 Next
@@ -1067,7 +1067,7 @@ Module TCPControl
         For ArrayPosition = 1 To ArraySize
             totalCkSum = 0
             For functNum As Integer = 0 To 19
-                totalCkSum = totalCkSum + allData(ArrayPosition).strData(functNum).functckSum
+                totalCkSum = totalCkSum + allData(ArrayPosition).funcData(functNum).functckSum
             Next
             ' Each record's CHKSum is the two's complement of its own function checksums. And 255 keeps
             ' the result in byte range. For example, a total of 300 gives 300 Xor 255 = 467, plus

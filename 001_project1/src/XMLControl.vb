@@ -31,8 +31,8 @@ Module XMLControl
                 .Indentation = 3
                 .WriteStartDocument()
                 .WriteStartElement("FunctionButtonData")
-                ' Always writes 32 buttons, using allData(1) to allData(32) and strData(0) to
-                ' strData(19) of each.
+                ' Always writes 32 buttons, using allData(1) to allData(32) and funcData(0) to
+                ' funcData(19) of each.
                 For x = 1 To 32
 
                     ' Element names are built from PIDBtnNum, and XMLReadNew finds buttons by this
@@ -55,10 +55,10 @@ Module XMLControl
 
                         .WriteStartElement("Func" & m)
 
-                        .WriteElementString("BtnFuncMID", allData(x).strData(m - 1).functMID)
-                        .WriteElementString("BtnFuncPID", allData(x).strData(m - 1).functPID)
-                        .WriteElementString("BtnFuncDATA", allData(x).strData(m - 1).functData)
-                        .WriteElementString("BtnFuncCHK", allData(x).strData(m - 1).functckSum)
+                        .WriteElementString("BtnFuncMID", allData(x).funcData(m - 1).functMID)
+                        .WriteElementString("BtnFuncPID", allData(x).funcData(m - 1).functPID)
+                        .WriteElementString("BtnFuncDATA", allData(x).funcData(m - 1).functData)
+                        .WriteElementString("BtnFuncCHK", allData(x).funcData(m - 1).functckSum)
 
                         .WriteEndElement()
                     Next
@@ -292,7 +292,7 @@ Module XMLControl
                                 allData(ArrayPosition).Reserve3 = xmlnode.ChildNodes(intCount - 1).ChildNodes(7).FirstChild.InnerText
 
                                 Dim funcNode As String
-                                ' funcCount advances only on a name match, so strData is filled
+                                ' funcCount advances only on a name match, so funcData is filled
                                 ' from index 0 without gaps even when some Func positions are
                                 ' skipped.
                                 Dim funcCount As Integer = 0
@@ -314,15 +314,15 @@ Module XMLControl
 
                                         ' compare file button name
                                         'intCount - 1 points to children within .ssc file
-                                        allData(ArrayPosition).strData(funcCount).functMID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
+                                        allData(ArrayPosition).funcData(funcCount).functMID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(0).FirstChild.InnerText
 
 
-                                        allData(ArrayPosition).strData(funcCount).functPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
+                                        allData(ArrayPosition).funcData(funcCount).functPID = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(1).FirstChild.InnerText
 
-                                        allData(ArrayPosition).strData(funcCount).functData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
+                                        allData(ArrayPosition).funcData(funcCount).functData = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(2).FirstChild.InnerText
 
 
-                                        allData(ArrayPosition).strData(funcCount).functckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
+                                        allData(ArrayPosition).funcData(funcCount).functckSum = xmlnode.ChildNodes(intCount - 1).LastChild.ChildNodes(b - 1).ChildNodes(3).FirstChild.InnerText
 
                                         funcCount = funcCount + 1
                                     End If
