@@ -684,7 +684,7 @@ Partial Public Class Main
     End Sub
 
     '*****************************************************************************  Takedown
-    Private Sub cbILSFTakeDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbILSTakeDown.Click
+    Private Sub cbILSTakeDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbILSTakeDown.Click
 
         ' This follows the same scheme as cbScene_Click for Takedown, with the level taken from
         ' cmbSIFZTD.

@@ -33,7 +33,7 @@ Partial Public Class Main
         Me.Show()
     End Sub
     '=========================================================================================================
-    Private Sub Medium1024X768ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Large1024X768ToolStripMenuItem.Click
+    Private Sub Large1024X768ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Large1024X768ToolStripMenuItem.Click
         Me.Hide()
         tabCtrlPanel.Visible = False
         gbButtonPanel.Visible = False
