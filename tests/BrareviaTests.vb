@@ -4,7 +4,7 @@ Imports Interop
 
 Public Class BrareviaTests
 
-    ' The program's load (Main.4.vb formLoad_Load) with its placeholders: the licence is refused with a
+    ' The program's load (Main.Startup.vb formLoad_Load) with its placeholders: the licence is refused with a
     ' message box, Remove(54) passes, and Refresh then leaves bounds and fonts as they were.
     <Fact>
     Public Sub ThePlaceholdersAreRefusedAndRefreshResizesNothing()

@@ -1,7 +1,7 @@
 Imports project1
 
-' A button's functions from the tree into allData and back: FunctionLookUp (DataControl.4.vb), called by
-' SearchTree when saveData commits a button, and DataTree.LoadTree (DataTree.2.vb), called by the next pick.
+' A button's functions from the tree into allData and back: FunctionLookUp (DataControl.FunctCodes.vb), called by
+' SearchTree when saveData commits a button, and DataTree.LoadTree (DataTree.LoadTree.vb), called by the next pick.
 ' Controls are clicked as a mouse click raises their events; the form is the program's default instance.
 Public Class DataTreeTests
     Implements IDisposable

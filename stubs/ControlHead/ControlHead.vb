@@ -99,7 +99,7 @@ Module ControlHead
     End Function
 
     ' The kept records, then blank ones up to 32: FF n FF FF FF FF FF FF and 80 x FF, as the program's
-    ' own blank record (Main.14.vb InitializeDataArray).
+    ' own blank record (Main.FunctionTree.vb InitializeDataArray).
     Function TableToSend() As Byte()
         Dim reply(FullTable - 1) As Byte
         SyncLock keep

@@ -4,7 +4,7 @@ Option Explicit On
 
 Namespace My
 
-    ' The control head's address (TCPControl.vb, the Timer3 poll in Main.14.vb, ConnWizardPage2.vb). Its
+    ' The control head's address (TCPControl.vb, the Timer3 poll in Main.FunctionTree.vb, ConnWizardPage2.vb). Its
     ' default is in App.config, which the build copies as project1.exe.config.
     <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "8.0.0.0"),  _
      Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
